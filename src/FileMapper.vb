@@ -1,0 +1,78 @@
+Imports System.Drawing
+Imports System.Math
+Imports Microsoft.VisualBasic.FileIO
+
+Public Class FileMapper
+
+    Dim il As New List(Of MapPoint)
+    Dim maxim As Integer = 100
+    Dim bc As Color = Color.White
+    Public Property Maximum() As Integer
+        Get
+            Return maxim
+        End Get
+        Set(ByVal value As Integer)
+            maxim = value
+            ' Points stored for the old scale are dropped, so pieces must be painted after Maximum
+            ' is set.
+            il.Clear()
+            PaintMe(Me.CreateGraphics)
+        End Set
+    End Property
+    Public Property PanelBackColor() As Color
+        Get
+            Return Me.BackColor
+        End Get
+        Set(ByVal value As Color)
+            bc = value
+            PaintMe(Me.CreateGraphics)
+        End Set
+    End Property
+    Public Sub Empty()
+        Me.CreateGraphics.FillRegion(Brushes.White, New Region(New Rectangle(0, 0, Me.Width, Me.Height)))
+    End Sub
+
+    Private Sub UserControl1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        PaintMe(e.Graphics)
+    End Sub
+    Public Sub PaintMe(ByVal e As Graphics)
+
+        Me.BackColor = bc
+
+        ' Whole pixels per piece plus one, so neighbouring stripes overlap rather than leave gaps:
+        ' 731 px over 100 pieces gives 7 + 1 = 8.
+        Dim act As Integer = (Fix(Me.Width / maxim) + 1)
+        For Each mppoint As MapPoint In il
+            e.FillRectangle(New SolidBrush(mppoint._C), GetRelativePoint(mppoint._I), 0, act, Me.Height)
+        Next
+    End Sub
+
+    Public Sub PaintPoint(ByVal x As Integer, ByVal c As Color)
+        Me.BackColor = bc
+        Dim mp As New MapPoint
+        mp._C = c
+        mp._I = x
+        ' Kept so Paint and Resize can redraw the stripe later.
+        il.Add(mp)
+        Dim act As Integer = (Fix(Me.Width / maxim) + 1)
+        Me.CreateGraphics.FillRectangle(New SolidBrush(c), GetRelativePoint(x), 0, act, Me.Height)
+    End Sub
+
+    Private Function GetRelativePoint(ByVal i As Integer) As Integer
+        ' Piece 50 of 100 on 731 px gives 365.5, rounded to 366. Maximum must be above zero.
+        Return (i / maxim) * Size.Width
+    End Function
+
+    Private Sub PieceIndexView_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        Empty()
+        PaintMe(Me.CreateGraphics)
+    End Sub
+
+    Private Sub FileMapper_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    End Sub
+End Class
+
+Public Class MapPoint
+    Public _C As Color
+    Public _I As Integer
+End Class
