@@ -45,10 +45,39 @@ Public Class FeedsManager
             Dim l As String = ""
             ' One line per channel with the fields joined by "╝" in this fixed order: ID,
             ' autodownload, Name, interval, ParentURL.
-            l = k.ID & "╝" & k.autodownload & "╝" & k.Name & "╝" & k.Interval.Seconds & "╝" & k.ParentURL
+            l = k.ID & "╝" & k.autodownload & "╝" & k.Name & "╝" & k.Interval.TotalSeconds & "╝" & k.ParentURL
             LIST.Add(l)
         Next
         SettingsManager.SetSettingStrList("feed" & cu, LIST)
+    End Sub
+    ''' <summary>
+    ''' Reads back the channels Save wrote under "feed" &amp; cu, then fetches their feeds off the UI
+    ''' thread.
+    ''' </summary>
+    Public Sub LoadFromSave(ByVal cu As String)
+        Channels.Clear()
+        For Each line As String In SettingsManager.GetSettingStrList("feed" & cu)
+            Dim f As String() = line.Split("╝")
+            Dim n As New NovelliChannel
+            n.ID = f(0)
+            n.autodownload = CBool(f(1))
+            n.Name = f(2)
+            n.Interval = TimeSpan.FromSeconds(CDbl(f(3)))
+            n.ParentURL = f(4)
+            Channels.Add(n)
+        Next
+        RaiseEvent LoadCommenced()
+        Dim loader As New Threading.Thread(AddressOf InitChannelsASY)
+        loader.Start()
+    End Sub
+    ''' <summary>
+    ''' Checks every channel, then raises ChannelsUpdated.
+    ''' </summary>
+    Public Sub CheckAllChannels()
+        For Each k As NovelliChannel In Channels.ToArray
+            CheckChannelForUpdates(k)
+        Next
+        RaiseEvent ChannelsUpdated()
     End Sub
     ''' <summary>
     ''' Fetches every saved channel's feed again and rebinds RssC by ID. Inited and Loaded come only

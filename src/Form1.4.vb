@@ -288,19 +288,19 @@ Partial Public Class Form1
 
 
         ' These counters read the displayed texts of columns 3, 4 and 5. They depend on the exact
-        ' state strings and on the formatted zero speed, so renaming a state text changes the
-        ' counts.
+        ' state strings and on the empty text UpdateTorrentItem writes for a zero speed, so
+        ' renaming a state text changes the counts.
         For Each item As ListViewItem In TorrentListView.Items
 
             Dim stateofi As String = item.SubItems(3).Text
 
 
-            If stateofi = "Descargando" Then
+            If stateofi = "Downloading" Then
                 s_down += 1
 
                 ' A downloading row with zero download speed (column 4) counts as inactive. A
                 ' seeding row is judged by its upload speed in column 5.
-                If item.SubItems(4).Text = FormatSizeString(0) & "/s" Then
+                If item.SubItems(4).Text = "" Then
                     s_inactive += 1
                 Else
                     s_active += 1
@@ -310,7 +310,7 @@ Partial Public Class Form1
 
             ElseIf stateofi = "Seeding" Then
 
-                If item.SubItems(5).Text = FormatSizeString(0) & "/s" Then
+                If item.SubItems(5).Text = "" Then
                     s_inactive += 1
 
                 Else
@@ -321,12 +321,12 @@ Partial Public Class Form1
                 s_complete += 1 ' ajouter a complet
 
 
-            ElseIf stateofi = "Parado" Then ' tout ce qui est inactif
+            ElseIf stateofi = "Stopped" Then ' tout ce qui est inactif
 
                 s_inactive += 1
-            ElseIf stateofi = "Parando" Then
+            ElseIf stateofi = "Stopping" Then
                 s_inactive += 1
-            ElseIf stateofi = "Pausado" Then
+            ElseIf stateofi = "Paused" Then
                 s_inactive += 1
             ElseIf stateofi = "Hashing" Then
                 s_inactive += 1

@@ -29,6 +29,7 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ShowFilesMapToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents TorrentListView As DBListView
     Friend WithEvents TrackersListView As DBListView
     Friend WithEvents FilesListView As DBListView

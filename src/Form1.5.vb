@@ -358,19 +358,19 @@ Partial Public Class Form1
 
         Select Case SelectedFilter
 
-            Case "Downloading"
+            Case "Descargando"
 
                 If state = "Downloading" Then result = True Else result = False
 
-            Case "Active"
+            Case "Activo"
 
                 If ((state = "Downloading" Or state = "Seeding") And (downspeed > 0 Or upspeed > 0)) Then result = True Else result = False
 
-            Case "Completed"
+            Case "Completado"
 
                 If state = "Seeding" Then result = True Else result = False
 
-            Case "Inactive"
+            Case "Inactivo"
 
                 ' Any torrent with either speed at zero counts as inactive, whatever its state.
                 If state = "Hashing" Or state = "Error" Or state = "Metadata" Or state = "Paused" Or state = "Stopping" Or state = "Stopped" Or downspeed = 0 Or upspeed = 0 Then result = True Else result = False
@@ -586,6 +586,13 @@ Partial Public Class Form1
 
         End If
 
+        UI_Updater.Start()
+
+        LoadMiscSettings()
+        StartEngine()
+
+        LoadAddedTorrent()
+
         ' An empty "loadtorrentfrom" setting means no folder is scanned at startup.
         If SettingsManager.GetSettingStr("loadtorrentfrom") = "" Then
         Else
@@ -593,13 +600,6 @@ Partial Public Class Form1
             AutoLoadTorrents(SettingsManager.GetSettingStr("loadtorrentfrom"))
 
         End If
-
-        UI_Updater.Start()
-
-        LoadMiscSettings()
-        StartEngine()
-
-        LoadAddedTorrent()
 
         CheckForCommandLines()
 

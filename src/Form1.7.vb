@@ -89,7 +89,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub CloseNovelliToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseNovelliToolStripMenuItem1.Click
+    Private Sub CloseNovelliToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseNovelliToolStripMenuItem1.Click, ExitToolStripMenuItem.Click
         ' End terminates the process at once without the normal form closing. The tray icon is
         ' hidden first so it does not stay behind in the notification area.
         ShutdownEngine()
@@ -238,7 +238,7 @@ Partial Public Class Form1
         NotifyIcon1.Tag = ""
     End Sub
 
-    Private Sub ForceStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ForceStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopToolStripMenuItem.Click
         If TorrentListView.SelectedItems.Count <> 0 Then
             For Each item As ListViewItem In TorrentListView.SelectedItems
                 GetTorrentObjectHandleByHash(item.Tag).ForceStop()

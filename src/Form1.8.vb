@@ -25,7 +25,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CheckAllFeedsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllFeedsToolStripMenuItem.Click
-
+        Dim thread_all As New Thread(AddressOf feedo.CheckAllChannels)
+        thread_all.Start()
     End Sub
 
     Private Sub feedo_ChannelsUpdated() Handles feedo.ChannelsUpdated

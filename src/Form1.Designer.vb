@@ -210,6 +210,7 @@ Partial Class Form1
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.TrackerAnnouncer = New System.Windows.Forms.Timer(Me.components)
         Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.TorrentListView = New BShare.DBListView()
         Me.TNumberListView = New System.Windows.Forms.ColumnHeader()
         Me.TNamesListView = New System.Windows.Forms.ColumnHeader()
@@ -984,6 +985,7 @@ Partial Class Form1
         '
         'TabControl1
         '
+        Me.TabControl1.ImageList = Me.ImageList1
         Me.TabControl1.Controls.Add(Me.TorrentInfoTab)
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage7)
@@ -1933,6 +1935,16 @@ Partial Class Form1
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, "Player play.png")
         Me.ImageList2.Images.SetKeyName(1, "Player pause.png")
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "Crystal_Clear_app_logout.png")
+        Me.ImageList1.Images.SetKeyName(1, "Crystal_Clear_app_fonts.png")
+        Me.ImageList1.Images.SetKeyName(2, "Crystal_Clear_action_editcopy.png")
+        Me.ImageList1.Images.SetKeyName(3, "Crystal_Clear_app_terminal.png")
+        Me.ImageList1.Images.SetKeyName(4, "Crystal_Clear_app_no3D.png")
         '
         'TorrentListView
         '
