@@ -58,4 +58,52 @@ Public Module App
         poll.Start()
     End Sub
 
+    Private ReadOnly rnd As New Random
+
+    ''' <summary>
+    ''' A new folder under the temp folder holding one file of random bytes per size given.
+    ''' </summary>
+    Public Function NewDataFolder(ByVal name As String, ParamArray sizes As Integer()) As String
+        Dim dir = Path.Combine(Path.GetTempPath, "bshare-" & Guid.NewGuid.ToString("N"), name)
+        Directory.CreateDirectory(dir)
+        For i = 0 To sizes.Length - 1
+            Dim data(sizes(i) - 1) As Byte
+            rnd.NextBytes(data)
+            File.WriteAllBytes(Path.Combine(dir, "file" & i & ".bin"), data)
+        Next
+        Return dir
+    End Function
+
+    ''' <summary>
+    ''' Writes a .torrent of the folder beside it, announcing to the local tracker, whose whitelist
+    ''' then holds its hash.
+    ''' </summary>
+    Public Function MakeTorrentFile(ByVal folder As String) As String
+        Dim creator As New MonoTorrent.Common.TorrentCreator
+        Dim tier As New MonoTorrent.RawTrackerTier
+        tier.Add(Tracker)
+        creator.Announces.Add(tier)
+        creator.PieceLength = 16384
+        Dim target = folder & ".torrent"
+        Using stream As New FileStream(target, FileMode.Create)
+            creator.Create(New MonoTorrent.Common.TorrentFileSource(folder), stream)
+        End Using
+        Whitelist(MonoTorrent.Common.Torrent.Load(target).InfoHash.ToHex)
+        Return target
+    End Function
+
+    Public ReadOnly Property Tracker As String
+        Get
+            Return Environment.GetEnvironmentVariable("BSHARE_TRACKER")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Lets the local opentracker serve the hash (it only serves whitelisted hashes).
+    ''' </summary>
+    Public Sub Whitelist(ByVal hex As String)
+        File.AppendAllText(Environment.GetEnvironmentVariable("BSHARE_WHITELIST"), hex.ToLower & vbLf)
+        Process.Start("kill", "-HUP " & Environment.GetEnvironmentVariable("BSHARE_TRACKER_PID")).WaitForExit()
+    End Sub
+
 End Module
