@@ -24,6 +24,17 @@ Public Module App
     End Property
 
     ''' <summary>
+    ''' Closes the running window as an exit does (ShutdownEngine saves the state), and starts a new
+    ''' one as the next start of the program would.
+    ''' </summary>
+    Public Sub Restart()
+        Main.ShutdownEngine()
+        Global.BShare.API.IsRunning = False
+        Global.BShare.My.MyProject.Forms.Form1 = Nothing
+        Dim again = Main
+    End Sub
+
+    ''' <summary>
     ''' Runs the message loop until the condition holds; fails after the timeout.
     ''' </summary>
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
