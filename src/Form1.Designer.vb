@@ -705,7 +705,7 @@ Partial Class Form1
         Me.TreeSplitter.Panel2.Controls.Add(Me.Panel2)
         Me.TreeSplitter.Panel2.Controls.Add(Me.PictureBox1)
         Me.TreeSplitter.Panel2.Controls.Add(Me.Label18)
-        Me.TreeSplitter.Panel2.Enabled = False
+        Me.TreeSplitter.Panel2.Enabled = True
         Me.TreeSplitter.Size = New System.Drawing.Size(246, 633)
         Me.TreeSplitter.SplitterDistance = 401
         Me.TreeSplitter.SplitterWidth = 5
@@ -781,6 +781,7 @@ Partial Class Form1
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.LabelTree)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel2.Location = New System.Drawing.Point(12, 235)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(223, 189)
@@ -800,7 +801,7 @@ Partial Class Form1
         Me.LabelTree.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode8})
         Me.LabelTree.Size = New System.Drawing.Size(223, 189)
         Me.LabelTree.TabIndex = 1
-        Me.LabelTree.Visible = False
+        Me.LabelTree.Visible = True
         '
         'PictureBox1
         '
