@@ -32,7 +32,7 @@ Partial Class TorrentInfo
         '
         Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button1.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Button1.Location = New System.Drawing.Point(420, 308)
+        Me.Button1.Location = New System.Drawing.Point(500, 308)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(75, 23)
         Me.Button1.TabIndex = 1
@@ -48,7 +48,7 @@ Partial Class TorrentInfo
         Me.ListView1.FullRowSelect = True
         Me.ListView1.Location = New System.Drawing.Point(12, 12)
         Me.ListView1.Name = "ListView1"
-        Me.ListView1.Size = New System.Drawing.Size(483, 290)
+        Me.ListView1.Size = New System.Drawing.Size(563, 290)
         Me.ListView1.TabIndex = 0
         Me.ListView1.UseCompatibleStateImageBehavior = False
         Me.ListView1.View = System.Windows.Forms.View.Details
@@ -61,7 +61,7 @@ Partial Class TorrentInfo
         'ColumnHeader2
         '
         Me.ColumnHeader2.Text = "Valor"
-        Me.ColumnHeader2.Width = 260
+        Me.ColumnHeader2.Width = 340
         '
         'TorrentInfo
         '
@@ -69,7 +69,7 @@ Partial Class TorrentInfo
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Button1
-        Me.ClientSize = New System.Drawing.Size(507, 343)
+        Me.ClientSize = New System.Drawing.Size(587, 343)
         Me.Controls.Add(Me.ListView1)
         Me.Controls.Add(Me.Button1)
         Me.MinimizeBox = False

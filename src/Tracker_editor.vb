@@ -44,6 +44,12 @@ Public Class Tracker_editor
             If Not urls.Contains(s) Then urls.Add(s)
         Next
         torrent.TrackerManager.UpdateTrackers(New TrackerTier(urls.ToArray()))
+        ' The main window's Trackers tab only refreshes the status of the rows it already lists;
+        ' emptying it makes its next update list this torrent's trackers again.
+        If Form1.TrackersListView.Tag = torrent.Torrent.InfoHash.ToString() Then
+            Form1.TrackersListView.Items.Clear()
+            Form1.TrackersListView.Tag = Nothing
+        End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
