@@ -37,6 +37,9 @@ Partial Public Class Form1
             PieceIndexView1.BrushColor = c
             Npb1.Color = Color.FromArgb(Not c.R, Not c.G, Not c.B)
         End If
+        ' Mono sizes a ToolStripTextBox by its text, down to nothing when empty; the minimum size
+        ' gives the search box back its designed width.
+        ToolStripTextBox1.TextBox.MinimumSize = New Size(200, 0)
         ReArrangeMenu()
     End Sub
 
@@ -59,14 +62,21 @@ Partial Public Class Form1
             {"SeachTextBox", ToolStripTextBox1}, {"SearchButton", ToolStripSplitButton3},
             {"PauseStartButton", ToolStripButton4}, {"StopButton", ToolStripButton2},
             {"TorrentDown", ToolStripButton6}, {"TorrentUP", ToolStripButton7}}
-        ToolStrip1.Items.Clear()
+        ' Items are moved in place rather than cleared and added again: under Mono a cleared
+        ' ToolStripTextBox fails when it paints.
+        Dim index As Integer = 0
         For Each name As String In SettingsManager.GetSettingStr("menuOrder").Split(";")
             If name = "|" Then
-                ToolStrip1.Items.Add(New ToolStripSeparator)
+                ToolStrip1.Items.Insert(index, New ToolStripSeparator)
+                index += 1
             ElseIf byName.ContainsKey(name) Then
-                ToolStrip1.Items.Add(byName(name))
+                ToolStrip1.Items.Insert(index, byName(name))
+                index += 1
             End If
         Next
+        While ToolStrip1.Items.Count > index
+            ToolStrip1.Items.RemoveAt(index)
+        End While
     End Sub
 
     ''' <summary>
