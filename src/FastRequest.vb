@@ -17,6 +17,7 @@ Public Class FastRequest
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
+            Dim number As Integer = CInt(Me.TextBox1.Text)
         Catch ex As Exception
             MsgBox("Invalid number intered.")
             Exit Sub

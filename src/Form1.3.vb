@@ -222,17 +222,19 @@ Partial Public Class Form1
         Dim lstNOTAdded As New List(Of ListViewItem)
         ' Items whose hash is already listed are removed from tempListOfTLVI and are not counted
         ' as loaded.
-        For Each i As ListViewItem In tempListOfTLVI
-            If Not IsTorrentinListView(CStr(i.Tag)) Then
-                TorrentListView.Items.Add(i)
-                number_of_torrents_loaded += 1
-            Else
-                lstNOTAdded.Add(i)
-            End If
-        Next
-        For Each todelete As ListViewItem In lstNOTAdded
-            tempListOfTLVI.Remove(todelete)
-        Next
+        SyncLock tempListOfTLVI
+            For Each i As ListViewItem In tempListOfTLVI
+                If Not IsTorrentinListView(CStr(i.Tag)) Then
+                    TorrentListView.Items.Add(i)
+                    number_of_torrents_loaded += 1
+                Else
+                    lstNOTAdded.Add(i)
+                End If
+            Next
+            For Each todelete As ListViewItem In lstNOTAdded
+                tempListOfTLVI.Remove(todelete)
+            Next
+        End SyncLock
         lstNOTAdded.Clear()
         TellUserNumberOfRT()
     End Sub

@@ -265,7 +265,9 @@ Partial Public Class Form1
 
         End Try
 
-        tempListOfTLVI.Add(litem)
+        SyncLock tempListOfTLVI
+            tempListOfTLVI.Add(litem)
+        End SyncLock
 
     End Sub
 

@@ -121,7 +121,9 @@ Partial Public Class Form1
         engine.Register(myTManager)
 
         'call when loading settings
-        Me.torrents.Add(myTManager)
+        SyncLock torrents
+            Me.torrents.Add(myTManager)
+        End SyncLock
 
         Dim current_state As Integer = torrstate_handle.GetKey("state")
         Dim temp_state_str = ""
@@ -169,7 +171,9 @@ Partial Public Class Form1
             lvi.SubItems.Add(New ListViewItem.ListViewSubItem(lvi, ""))
         End Try
 
-        tempListOfTLVI.Add(lvi)
+        SyncLock tempListOfTLVI
+            tempListOfTLVI.Add(lvi)
+        End SyncLock
 
     End Sub
 

@@ -404,7 +404,7 @@ Partial Public Class Form1
             If handle IsNot Nothing Then
                 If SettingsManager.GetSettingBool("confirmRemoval") Then
                     If MsgBox("¿ Deseas eliminarlo " & handle.Torrent.Name & " ? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        TorrentListView.Items(TorrentListView.SelectedIndices(0)).Remove()
+                        TorrentListView.Items.Cast(Of ListViewItem).First(Function(row) row.Tag = hash).Remove()
                         torrents.Remove(handle)
                         FileIO.FileSystem.DeleteFile(getMTTFTorrentByName(handle.Torrent.Name), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         Dim DeleteTorrentThread As New Thread(AddressOf RemoveAnStopwithoutaty)
@@ -412,7 +412,7 @@ Partial Public Class Form1
                         AppendLogLine(TimeStamp() & "Torrent : " & handle.Torrent.Name & " se encuentra actualmente siendo eliminado, puede que no sea capaz de añadirlo ahora")
                     End If
                 Else
-                    TorrentListView.Items(TorrentListView.SelectedIndices(0)).Remove()
+                    TorrentListView.Items.Cast(Of ListViewItem).First(Function(row) row.Tag = hash).Remove()
                     torrents.Remove(handle)
                     FileIO.FileSystem.DeleteFile(getMTTFTorrentByName(handle.Torrent.Name), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                     Dim DeleteTorrentThread As New Thread(AddressOf RemoveAnStopwithoutaty)
@@ -429,7 +429,7 @@ Partial Public Class Form1
             If handle IsNot Nothing Then
                 If SettingsManager.GetSettingBool("confirmRemoval") Then
                     If MsgBox("¿ Deseas realmente eliminarlo " & handle.Torrent.Name & " ? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        TorrentListView.Items(TorrentListView.SelectedIndices(0)).Remove()
+                        TorrentListView.Items.Cast(Of ListViewItem).First(Function(row) row.Tag = hash).Remove()
                         torrents.Remove(handle)
                         FileIO.FileSystem.DeleteFile(getMTTFTorrentByName(handle.Torrent.Name), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         Dim DeleteTorrentThread As New Thread(AddressOf RemoveAnStopandDeleteTdata)
@@ -437,7 +437,7 @@ Partial Public Class Form1
                         AppendLogLine(TimeStamp() & "Torrent : " & handle.Torrent.Name & " se encuentra actualmente siendo eliminado, puede que no sea capaz de añadirlo ahora")
                     End If
                 Else
-                    TorrentListView.Items(TorrentListView.SelectedIndices(0)).Remove()
+                    TorrentListView.Items.Cast(Of ListViewItem).First(Function(row) row.Tag = hash).Remove()
                     torrents.Remove(handle)
                     FileIO.FileSystem.DeleteFile(getMTTFTorrentByName(handle.Torrent.Name), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                     Dim DeleteTorrentThread As New Thread(AddressOf RemoveAnStopandDeleteTdatawithoutaty)

@@ -31,6 +31,7 @@ Partial Public Class Form1
 
     Private Sub feedo_ChannelsUpdated() Handles feedo.ChannelsUpdated
         FeedsengineST.Text = "Motor de alimentadores FEED:Todos los feeds actualizados."
+        RebuildFeedCatalog()
     End Sub
 
     Private Sub AddNewFeedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddNewFeedToolStripMenuItem.Click
@@ -96,6 +97,9 @@ Partial Public Class Form1
                 ' to the engine.
                 KKo.Tag = c.ID
                 KKo2.Tag = c.ID
+                ' Mono raises no DropDownItemClicked for an item that has its own submenu, so the
+                ' channel's Click starts the check too.
+                AddHandler KKo2.Click, Sub(item, args) CheckFeedToolStripMenuItem_DropDownItemClicked(CheckFeedToolStripMenuItem, New ToolStripItemClickedEventArgs(item))
 
 
                 RemoveFeedToolStripMenuItem.DropDownItems.Add(KKo)

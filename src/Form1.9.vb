@@ -124,6 +124,12 @@ Partial Public Class Form1
             Thread.Sleep(100)
         End While
         engine.Unregister(t)
+        ' The label tree counts come from LabelManager, which the UI timer reads.
+        Me.Invoke(Sub()
+                      For Each label As String In LabelManager.GetTorrentLabels(t.Torrent.InfoHash.ToString).ToArray
+                          LabelManager.RemoveLabelForTorrent(t.Torrent.InfoHash.ToString, label)
+                      Next
+                  End Sub)
         If Directory.Exists(basedire & "\" & hex) Then Directory.Delete(basedire & "\" & hex, True)
         AppendLogLine(TimeStamp() & "Torrent : " & t.Torrent.Name & " eliminado.")
         beingRemoved.Remove(hex)

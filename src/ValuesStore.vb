@@ -18,7 +18,7 @@ Public Class ValuesStore
     Public Function GetKey(ByVal name As String)
         For Each line As String In il
             If line.Split("!")(0) = name Then
-                Return line.Split("!")(1)
+                Return line.Split("!".ToCharArray, 2)(1)
             End If
         Next
         Return Nothing
