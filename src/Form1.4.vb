@@ -60,7 +60,7 @@ Partial Public Class Form1
                     Call CleanUI()
                 Else
                     ' Only the manager whose info hash matches the Tag of the single selected row
-                    ' fills the General tab (index 0).
+                    ' fills the detail tabs.
                     If TorrentListView.Items(TorrentListView.SelectedIndices(0)).Tag = manager.InfoHash.ToString Then
                         If TabControl1.SelectedIndex = 0 Then
 
@@ -164,7 +164,6 @@ Partial Public Class Form1
                         End If
 
 
-                    End If
 
                     ' TrackersListView.Tag holds the hash whose trackers are listed. On a match,
                     ' rows are refreshed only while the Trackers tab (index 1) is shown. Otherwise
@@ -251,11 +250,12 @@ Partial Public Class Form1
                     End If
 
 
-                    If TabControl1.SelectedIndex = 4 Then
+                    If TabControl1.SelectedIndex = 5 Then
 
                         UpdateTCharts(manager)
 
 
+                    End If
                     End If
 
 
@@ -403,12 +403,12 @@ Partial Public Class Form1
 
         DHT_STATUS.Text = "Estado DHT: " & engine.DhtEngine.State.ToString
 
-        If TabControl1.SelectedIndex = 4 Then
+        If TabControl1.SelectedIndex = 5 Then
             UpdateChart()
         End If
 
 
-        If tabcontrol1.selectedindex = 5 Then
+        If tabcontrol1.selectedindex = 4 Then
 
             RichTextBox1.Lines = logs.ToArray
         End If

@@ -242,7 +242,7 @@ Partial Public Class Form1
     Public Sub AddTorrentItemASY(hashstring As String, size As Long, name As String, downspeed As String, upspeed As String, statestring As String, trackers As List(Of String))
 
 
-        Dim litem As New ListViewItem("0" & TorrentListView.Items.Count)
+        Dim litem As New ListViewItem("0" & (TorrentListView.Items.Count + tempListOfTLVI.Count))
         litem.Tag = hashstring
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, name))
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, FormatSizeString(size)))
@@ -638,7 +638,7 @@ Partial Public Class Form1
     Public Sub AutoLoadTorrents(autoloaddir As String)
 
         If FileIO.FileSystem.DirectoryExists(autoloaddir) Then
-            For Each torrentFile As System.IO.FileInfo In FileIO.FileSystem.GetDirectoryInfo(autoloaddir).GetFiles
+            For Each torrentFile As System.IO.FileInfo In FileIO.FileSystem.GetDirectoryInfo(autoloaddir).GetFiles("*.torrent")
 
                 ' Files whose names are already known to isTorrentInTTMP are not loaded again.
                 If isTorrentInTTMP(torrentFile.Name) = False Then LoadTorrent(torrentFile.FullName)

@@ -54,7 +54,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Orders ToolStrip1 by the names in the "menuOrder" setting; "|" puts a separator. Unknown
-    ''' names are skipped.
+    ''' names are skipped, and items the order doesn't name are taken out.
     ''' </summary>
     Public Sub ReArrangeMenu()
         Dim byName As New Dictionary(Of String, ToolStripItem) From {
@@ -62,21 +62,21 @@ Partial Public Class Form1
             {"SeachTextBox", ToolStripTextBox1}, {"SearchButton", ToolStripSplitButton3},
             {"PauseStartButton", ToolStripButton4}, {"StopButton", ToolStripButton2},
             {"TorrentDown", ToolStripButton6}, {"TorrentUP", ToolStripButton7}}
-        ' Items are moved in place rather than cleared and added again: under Mono a cleared
-        ' ToolStripTextBox fails when it paints.
+        ' Under Mono a ToolStripTextBox fails when it paints after leaving its ToolStrip, so the
+        ' search box stays and the other items are taken out and put back around it.
+        For Each item As ToolStripItem In ToolStrip1.Items.Cast(Of ToolStripItem).ToArray
+            If item IsNot ToolStripTextBox1 Then ToolStrip1.Items.Remove(item)
+        Next
         Dim index As Integer = 0
         For Each name As String In SettingsManager.GetSettingStr("menuOrder").Split(";")
             If name = "|" Then
                 ToolStrip1.Items.Insert(index, New ToolStripSeparator)
                 index += 1
             ElseIf byName.ContainsKey(name) Then
-                ToolStrip1.Items.Insert(index, byName(name))
+                If byName(name) IsNot ToolStripTextBox1 Then ToolStrip1.Items.Insert(index, byName(name))
                 index += 1
             End If
         Next
-        While ToolStrip1.Items.Count > index
-            ToolStrip1.Items.RemoveAt(index)
-        End While
     End Sub
 
     ''' <summary>
@@ -221,6 +221,14 @@ Partial Public Class Form1
                 engine.DhtEngine.Announce(t.InfoHash, SettingsManager.GetSettingInt("port"))
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The detail tabs are filled for the selected torrent on the next tick; clearing them here
+    ''' keeps the last torrent's trackers, files and peers from staying when another is selected.
+    ''' </summary>
+    Private Sub TorrentListView_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TorrentListView.SelectedIndexChanged
+        CleanUI()
     End Sub
 
     ''' <summary>

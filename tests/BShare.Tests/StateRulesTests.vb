@@ -1,0 +1,136 @@
+Imports BShare
+Imports K = BShare.Tests.TorrentKit
+
+' Rules that jobs 1 to 8 rest on.
+<TestFixture>
+Public Class StateRulesTests
+    Inherits JobFixture
+
+    ' A torrent whose name climbs out of the save folder with ".." is not added.
+    <Test>
+    Public Sub NameWithDotDotIsRefused()
+        Dim escape = K.Unique("escape")
+        Dim t = K.Named(App.NewDataFolder("datos", 3000), "../" & escape, Path.Combine(Path.GetTempPath, escape & ".torrent"))
+        K.Drop(t)
+        App.Pump(2500)
+        Assert.AreEqual(0, K.Rows(K.Tag(t)).Length)
+        Assert.IsNull(K.Manager(K.Tag(t)))
+        Assert.IsFalse(Directory.Exists(Path.Combine(Path.GetDirectoryName(K.SaveFolder), escape)))
+    End Sub
+
+    ' The "loadtorrentfrom" scan adds the torrents of a folder holding other files too.
+    <Test>
+    Public Sub WatchFolderSkipsFilesThatAreNotTorrents()
+        Dim t = App.MakeTorrentFile(App.NewDataFolder(K.Unique("watch"), 3000))
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(t), "notas.txt"), "no es un torrent")
+        Assert.DoesNotThrow(Sub() App.Main.AutoLoadTorrents(Path.GetDirectoryName(t)))
+        K.Row(K.Tag(t))
+    End Sub
+
+    ' Two torrents saved under the same file name both come back at the next start.
+    ' ValuesStore: the first line of a name wins, AddKey replaces it or adds one, Save writes
+    ' the lines and a new store reads them.
+    <Test>
+    Public Sub ValuesStoreRoundTrip()
+        Dim name = Path.Combine(Path.GetTempPath, K.Unique("vs"))
+        File.WriteAllLines(name & ".as", {"a!1", "a!2", "b!x"})
+        Dim vs As New ValuesStore(name)
+        Assert.AreEqual("1", vs.GetKey("a"))
+        Assert.IsNull(vs.GetKey("c"))
+        Assert.IsTrue(vs.KeyExist("b"))
+        Assert.IsFalse(vs.KeyExist("c"))
+        vs.AddKey("a", "3")
+        vs.AddKey("c", "4")
+        vs.Save()
+        CollectionAssert.AreEqual({"a!3", "a!2", "b!x", "c!4"}, File.ReadAllLines(name & ".as"))
+        Assert.AreEqual("3", New ValuesStore(name).GetKey("a"))
+    End Sub
+
+    ' A value holding "!" (a folder such as "¡Películas!") comes back whole.
+    <Test>
+    Public Sub ValuesStoreKeepsValuesWithExclamationMarks()
+        Dim name = Path.Combine(Path.GetTempPath, K.Unique("vs"))
+        Dim vs As New ValuesStore(name)
+        vs.AddKey("savepath", "/home/ana/¡Películas!/2024")
+        vs.Save()
+        Assert.AreEqual("/home/ana/¡Películas!/2024", New ValuesStore(name).GetKey("savepath"))
+    End Sub
+
+    ' CheckForCorruptedSettings gives an unreadable "port" and "maxActiveTorrent" their
+    ' defaults and keeps a good value.
+    <Test>
+    Public Sub UnreadableSettingsGetDefaults()
+        Dim keys = {"port", "maxActiveTorrent", "MaxCons"}
+        Dim saved = keys.Select(Function(k) SettingsManager.GetSettingStr(k)).ToArray
+        Try
+            SettingsManager.SetSettingStr("port", "puerto")
+            SettingsManager.SetSettingStr("maxActiveTorrent", "")
+            SettingsManager.SetSettingStr("MaxCons", "123")
+            SettingsManager.CheckForCorruptedSettings()
+            Assert.AreEqual(52300, SettingsManager.GetSettingInt("port"))
+            Assert.AreEqual(10, SettingsManager.GetSettingInt("maxActiveTorrent"))
+            Assert.AreEqual(123, SettingsManager.GetSettingInt("MaxCons"))
+        Finally
+            For i = 0 To keys.Length - 1
+                SettingsManager.SetSettingStr(keys(i), saved(i))
+            Next
+        End Try
+    End Sub
+
+    ' With maxActiveTorrent 1, of three torrents started after the others only the first runs.
+    <Test>
+    Public Sub TorrentsPastTheLimitAreStopped()
+        Dim saved = SettingsManager.GetSettingStr("maxActiveTorrent")
+        Try
+            SettingsManager.SetSettingInt("maxActiveTorrent", 1)
+            App.Restart()
+            Dim seeds = {K.Seeded(3000), K.Seeded(3000), K.Seeded(3000)}
+            ' Rows 0 and 1 are never stopped; these come first when the list is empty.
+            K.Drop(App.MakeTorrentFile(App.NewDataFolder(K.Unique("fill"), 100)), App.MakeTorrentFile(App.NewDataFolder(K.Unique("fill"), 100)))
+            App.Pump(3000)
+            App.Main.StopAllToolStripMenuItem.PerformClick()
+            For Each s In seeds
+                K.Drop(s)
+                K.Row(K.Tag(s))
+            Next
+            K.WaitState(K.Tag(seeds(0)), "Seeding")
+            K.WaitState(K.Tag(seeds(1)), "Stopped")
+            K.WaitState(K.Tag(seeds(2)), "Stopped")
+        Finally
+            SettingsManager.SetSettingStr("maxActiveTorrent", saved)
+            App.Restart()
+        End Try
+    End Sub
+
+    ' Two torrents added together: down and up move the upper one a place down and back.
+    <Test>
+    Public Sub MoveDownAndUpReorderRows()
+        Dim a = App.MakeTorrentFile(App.NewDataFolder(K.Unique("move"), 2000))
+        Dim b = App.MakeTorrentFile(App.NewDataFolder(K.Unique("move"), 2000))
+        K.Drop(a, b)
+        Dim upper = {K.Row(K.Tag(a)), K.Row(K.Tag(b))}.OrderBy(Function(r) r.Index).First
+        Dim place = upper.Index
+        K.SelectOnly(CStr(upper.Tag))
+        App.Main.ToolStripButton6.PerformClick()
+        Assert.AreEqual(place + 1, upper.Index)
+        App.Main.ToolStripButton7.PerformClick()
+        Assert.AreEqual(place, upper.Index)
+    End Sub
+
+    ' A torrent with half its data on disk shows 50 % in the General tab.
+    <Test>
+    Public Sub PartialDataShowsItsProgress()
+        Dim t = K.Seeded(32768, 32768)
+        File.Delete(Path.Combine(K.SaveFolder, Path.GetFileNameWithoutExtension(t), "file1.bin"))
+        K.Drop(t)
+        K.WaitState(K.Tag(t), "Downloading")
+        K.SelectOnly(K.Tag(t))
+        App.Main.TabControl1.SelectedIndex = 0
+        App.WaitFor(Function() App.Main.H_LABEL_THASH.Text = K.Hex(t))
+        Assert.AreEqual("50 %", App.Main.H_PROGRESS_LABEL.Text)
+        Assert.AreEqual(50, App.Main.Npb1.Value)
+        StringAssert.StartsWith("32 KB", App.Main.H_LABEL_TOTALDOWNLOADED.Text)
+        StringAssert.Contains("(have 2)", App.Main.H_LABEL_NUMBER_OF_PIECES.Text)
+    End Sub
+
+End Class
