@@ -60,11 +60,11 @@ End Module
 
 <TestFixture>
 Public Class AppJobsTests
-    Inherits OwnTorrents
+    Inherits JobFixture
 
     <Test>
     Sub FeedAddListAndRemove()
-        Dim title = Uniq("Canal"), name = title & " propio", warn As New Box(DialogResult.OK)
+        Dim title = TorrentKit.Unique("Canal"), name = title & " propio", warn As New Box(DialogResult.OK)
         AddFeed(Feed(title, 2), name, True)
         Assert.AreEqual(1, warn.Texts.Count, "empty URL refused")
         Expect(2, Function() FeedItems(name))
@@ -154,7 +154,7 @@ Public Class AppJobsTests
     <Test>
     Sub ExitSavesStateAndFeedsForTheNextStart()
         Dim h = Add("exit", seeding:=True), hex = Main.GetTorrentObjectHandleByHash(h).InfoHash.ToHex
-        Dim name = Uniq("Salida"), url = Feed(name, 2)
+        Dim name = TorrentKit.Unique("Salida"), url = Feed(name, 2)
         AddFeed(url, name)
         Expect(2, Function() FeedItems(name))
         Dim saved = {"temps.BShare", "dht.BShare", "tup.as"}.Select(Function(n) Path.Combine(MYDIR, n)).ToArray

@@ -4,14 +4,10 @@ Imports BShare
 ''' <summary>Helpers of the tests of jobs 9-18: torrents of their own, rows, menus.</summary>
 Public Module Own
 
-    Function Uniq(tag As String) As String
-        Return tag & Guid.NewGuid.ToString("N").Substring(0, 8)
-    End Function
-
     ''' <summary>Adds a torrent of a new folder: its data is not in the save folder, so it downloads, or it
     ''' seeds from the folder. A label comes through the "TLS" setting "entry|label" (entry: its tracker).</summary>
     Function Add(tag As String, Optional label As String = Nothing, Optional seeding As Boolean = False, Optional entry As String = Nothing, Optional extraFile As String = Nothing) As String
-        Dim dir = NewDataFolder(Uniq(tag), 40000), tls = GetSettingStr("TLS")
+        Dim dir = NewDataFolder(TorrentKit.Unique(tag), 40000), tls = GetSettingStr("TLS")
         If extraFile IsNot Nothing Then IO.File.WriteAllText(Path.Combine(dir, extraFile), extraFile)
         Dim file = MakeTorrentFile(dir), h = MonoTorrent.Common.Torrent.Load(file).InfoHash.ToString
         If label IsNot Nothing Then SetSettingStr("TLS", If(entry, Tracker) & "|" & label)
@@ -52,8 +48,7 @@ Public Module Own
         Return Main.LabelTree.Nodes(0).Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text.StartsWith(name & "("))
     End Function
 
-    ''' <summary>Selects the label's node (Nothing: none). The label tree is hidden (a Fault test shows it),
-    ''' and selecting a node needs its handle, made here.</summary>
+    ''' <summary>Selects the label's node (Nothing: none); selecting a node needs the tree's handle, made here.</summary>
     Sub SelectLabel(name As String)
         Dim made = Main.LabelTree.Handle
         Main.LabelTree.SelectedNode = If(name Is Nothing, Nothing, LabelNode(name))
@@ -115,21 +110,13 @@ Public Class Box
     End Sub
 End Class
 
-' Each test starts with all torrents stopped, so the maxActiveTorrent limit leaves its own alone.
-Public MustInherit Class OwnTorrents
-    <SetUp>
-    Sub Quiet()
-        Main.engine.StopAll()
-    End Sub
-End Class
-
 <TestFixture>
 Public Class ListJobsTests
-    Inherits OwnTorrents
+    Inherits JobFixture
 
     <Test>
     Sub LabelsNewExistingAndRemove()
-        Dim f = Main, a = Add("lab"), b = Add("lab"), name = Uniq("Lab"), warn As New Box(DialogResult.OK)
+        Dim f = Main, a = Add("lab"), b = Add("lab"), name = TorrentKit.Unique("Lab"), warn As New Box(DialogResult.OK)
         Pick(a)
         OnDialog(Of NewLabel)(Sub(d)
             d.Button1.PerformClick()
@@ -150,7 +137,7 @@ Public Class ListJobsTests
 
     <Test>
     Sub LabelMenuActsOnItsTorrents()
-        Dim f = Main, other = Add("grp"), name = Uniq("Grp"), a = Add("grp", name), b = Add("grp", name)
+        Dim f = Main, other = Add("grp"), name = TorrentKit.Unique("Grp"), a = Add("grp", name), b = Add("grp", name)
         Expect(name & "(2)", Function() LabelNode(name)?.Text, "TLS labels")
         SelectLabel(name)
         f.StopAllWithThisLabelToolStripMenuItem.PerformClick()
@@ -167,7 +154,7 @@ Public Class ListJobsTests
 
     <Test>
     Sub FilterCountsAndRowColours()
-        Dim f = Main, name = Uniq("Flt"), s = Add("flt", name, True), d = Add("flt", name), x = Add("flt")
+        Dim f = Main, name = TorrentKit.Unique("Flt"), s = Add("flt", name, True), d = Add("flt", name), x = Add("flt")
         Pick(x)
         f.ToolStripButton2.PerformClick()
         Dim rows = f.TorrentListView.Items.Cast(Of ListViewItem)
@@ -222,7 +209,7 @@ Public Class ListJobsTests
             w.ListView1.Items(0).Selected = True
             w.StopToolStripMenuItem.PerformClick()
             Assert.AreEqual("Stopped", States(h))
-            w.T_V.Text = Uniq("nada")
+            w.T_V.Text = TorrentKit.Unique("nada")
             w.Button1.PerformClick()
             Assert.AreEqual("Resultados totales: 0", w.Total.Text)
         Finally

@@ -4,7 +4,7 @@ Imports BShare
 ''' <summary>The rules, branches and error paths jobs 9-18 rest on.</summary>
 <TestFixture>
 Public Class RulesTests
-    Inherits OwnTorrents
+    Inherits JobFixture
 
     <Test>
     Sub LabelsLogicKeepsLabelsPerTorrent()
@@ -40,7 +40,7 @@ Public Class RulesTests
 
     <Test>
     Sub LabelTreeIsShownAndFollowsRemoval()
-        Dim f = Main, kept = Uniq("Kept")
+        Dim f = Main, kept = TorrentKit.Unique("Kept")
         Dim a = Add("lt", kept), b = Add("lt", kept)
         Until(Function() LabelNode(kept)?.Text = kept & "(2)")
         Pick(b)
@@ -52,7 +52,7 @@ Public Class RulesTests
 
     <Test>
     Sub RemoveAllWithLabelRemovesItsRows()
-        Dim f = Main, other = Add("all"), name = Uniq("All"), a = Add("all", name), b = Add("all", name)
+        Dim f = Main, other = Add("all"), name = TorrentKit.Unique("All"), a = Add("all", name), b = Add("all", name)
         Until(Function() LabelNode(name)?.Text = name & "(2)")
         SelectLabel(name)
         Pick(other)
@@ -65,7 +65,7 @@ Public Class RulesTests
 
     ' A feeds manager of its own adds the feed, saves it; another loads it back.
     Private Function SaveAndLoad(url As String, name As String) As NovelliChannel
-        Dim key = Uniq("t"), fm As New FeedsManager(key)
+        Dim key = TorrentKit.Unique("t"), fm As New FeedsManager(key)
         fm.AddNewFeed(New NewFeedParameters With {.url = url, .name = name, .auto = True, .interval = TimeSpan.FromMinutes(20)})
         fm.Save(key)
         Dim back As New FeedsManager(key)
@@ -76,13 +76,13 @@ Public Class RulesTests
 
     <Test>
     Sub FeedsSaveAndLoadBack()
-        Dim url = Feed(Uniq("Saved"), 2), c = SaveAndLoad(url, "¡Mi feed!")
+        Dim url = Feed(TorrentKit.Unique("Saved"), 2), c = SaveAndLoad(url, "¡Mi feed!")
         Assert.AreEqual({"¡Mi feed!", url, "True", "20", "2"}, {c.Name, c.ParentURL, CStr(c.autodownload), CStr(c.Interval.TotalMinutes), CStr(c.RssC.Items.Count)})
     End Sub
 
     <Test>
     Sub CheckingFeedsListsTheirNewItems()
-        Dim f = Main, title = Uniq("Check")
+        Dim f = Main, title = TorrentKit.Unique("Check")
         AddFeed(Feed(title, 2), title)
         Expect(2, Function() FeedItems(title))
         Feed(title, 3)
@@ -115,7 +115,7 @@ Public Class RulesTests
 
     <Test>
     Sub SearchScopeFlagsAndFileNames()
-        Dim tag = Uniq("scope"), mark = tag & ".txt", h = Add(tag, extraFile:=mark)
+        Dim tag = TorrentKit.Unique("scope"), mark = tag & ".txt", h = Add(tag, extraFile:=mark)
         Try
             Scope(True, True)
             Assert.AreEqual("Torrent,File:" & mark, Found(tag))
