@@ -185,9 +185,8 @@ Public Class FeedsManager
         Return retin
     End Function
     Private Function ListChanged(ByVal old As RssItemCollection, ByVal newL As RssItemCollection) As Boolean
-        ' Or evaluates both sides, so an empty old or new list throws on index 0. IsNot compares
-        ' object references, not values.
-        If (old.Count <> newL.Count Or old(0).Guid IsNot newL(0).Guid) Then
+        ' OrElse stops at a count change, so index 0 is read only when both lists hold an item.
+        If (old.Count <> newL.Count OrElse (old.Count > 0 AndAlso old(0).Guid <> newL(0).Guid)) Then
             Return True
         End If
         Return False

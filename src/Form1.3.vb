@@ -121,10 +121,14 @@ Partial Public Class Form1
             Return
         End Try
 
-        If IsTorrentinListView(torrent.InfoHash.ToString) Then
-            MsgBox("Torrent '" & torrent.Name & "' se encuentra añadido.")
-            Return
-        End If
+        ' A torrent whose row is still waiting for the next tick is already among torrents, which
+        ' loaders on other threads add to under the same lock.
+        SyncLock torrents
+            If IsTorrentinListView(torrent.InfoHash.ToString) Or GetTorrentObjectHandleByHash(torrent.InfoHash.ToString) IsNot Nothing Then
+                MsgBox("Torrent '" & torrent.Name & "' se encuentra añadido.")
+                Return
+            End If
+        End SyncLock
 
 
         Dim temp As TorrentManager
@@ -147,7 +151,9 @@ Partial Public Class Form1
 
             engine.Register(temp)
 
-            torrents.Add(temp)
+            SyncLock torrents
+                torrents.Add(temp)
+            End SyncLock
 
             ' Autostart?
             If SettingsManager.GetSettingBool("autoStartWhenAdding") Then

@@ -29,7 +29,9 @@ Partial Public Class Form1
         ' per-torrent refresh. The counters, labels and DHT switch below still run.
         Try
 
-        For Each manager As TorrentManager In torrents
+        ' Torrents are visited in the order of their row numbers, so the first rows are the ones
+        ' that keep running.
+        For Each manager As TorrentManager In torrents.OrderBy(Function(t) getTorrentIndex(t.Torrent.InfoHash.ToString)).ToArray
 
 
             If manager.Torrent IsNot Nothing Then
@@ -47,7 +49,7 @@ Partial Public Class Form1
 
                 'Activer l'auto stop quand k'' a trop de torrent en marche ....
                 'verifier si le torrent n'est pas dans les n premiers
-                If activeCount > maxTorrent And getTorrentIndex(manager.Torrent.InfoHash.ToString) > maxTorrent Then
+                If activeCount > maxTorrent And getTorrentIndex(manager.Torrent.InfoHash.ToString) >= maxTorrent Then
                     manager.ForceStop()
                 End If
 
@@ -273,6 +275,11 @@ Partial Public Class Form1
 
         For Each cl As String In LabelManager.GetLabels
             UpdateLabelTreeItem(cl, LabelManager.GetTorrentsHashesByLabel(cl).Count)
+        Next
+        ' A label no torrent has any more is not among GetLabels; its node goes with a count of 0.
+        For Each n As TreeNode In LabelTree.Nodes(0).Nodes.Cast(Of TreeNode).ToArray
+            Dim nodelabel As String = n.Text.Substring(0, n.Text.LastIndexOf("("))
+            If n.Index > 0 And LabelManager.GetTorrentsHashesByLabel(nodelabel).Count = 0 Then UpdateLabelTreeItem(nodelabel, 0)
         Next
 
         Me.Text = "B-Share en Castellano | Descarga: " & FormatSizeString(engine.TotalDownloadSpeed) & "/s , Subida: " & FormatSizeString(engine.TotalUploadSpeed) & "/s "
@@ -615,13 +622,14 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The first node whose text contains the name wins, and 0 is returned when none does.
+    ''' The node whose text is the name followed by "(count)" wins, and 0 is returned when none is.
+    ''' The "(no etiquetado)" node at index 0 stands for the empty label.
     ''' </summary>
     Function getTreenodelabelindex(ByVal name As String) As Integer
 
         For Each i As TreeNode In LabelTree.Nodes(0).Nodes
 
-            If i.Text.StartsWith(name) Or i.Text.Contains(name) Then
+            If i.Text.Substring(0, i.Text.LastIndexOf("(")) = name Then
 
 
                 Dim p As Integer = LabelTree.Nodes(0).Nodes.IndexOf(i)
@@ -642,7 +650,7 @@ Partial Public Class Form1
 
         For Each i As TreeNode In LabelTree.Nodes(0).Nodes
 
-            If i.Text.StartsWith(name) Or i.Text.Contains(name) Then
+            If i.Text.Substring(0, i.Text.LastIndexOf("(")) = name Then
 
                 Islabelintreenode = True
 

@@ -242,7 +242,7 @@ Partial Public Class Form1
     Public Sub AddTorrentItemASY(hashstring As String, size As Long, name As String, downspeed As String, upspeed As String, statestring As String, trackers As List(Of String))
 
 
-        Dim litem As New ListViewItem("0" & (TorrentListView.Items.Count + tempListOfTLVI.Count))
+        Dim litem As New ListViewItem()
         litem.Tag = hashstring
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, name))
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, FormatSizeString(size)))
@@ -265,7 +265,10 @@ Partial Public Class Form1
 
         End Try
 
+        ' The number is read under the lock that adds the row, so rows added together differ. A
+        ' row already moved into the list stays in tempListOfTLVI until the next tick.
         SyncLock tempListOfTLVI
+            litem.Text = "0" & (TorrentListView.Items.Count + tempListOfTLVI.Where(Function(i) i.ListView Is Nothing).Count)
             tempListOfTLVI.Add(litem)
         End SyncLock
 
@@ -399,9 +402,9 @@ Partial Public Class Form1
 
             If t.IsSelected Then
 
-                ' An empty label never counts as selected. Without this, Contains("") would match
-                ' every node's text.
-                If t.Text.Contains(labeloftorrent) And labeloftorrent IsNot "" Then
+                ' A node stands for the label before its "(count)". An empty label never counts as
+                ' selected, not even on the "(no etiquetado)" node.
+                If t.Text.Substring(0, t.Text.LastIndexOf("(")) = labeloftorrent And labeloftorrent IsNot "" Then
 
                     result = True
 
@@ -424,8 +427,8 @@ Partial Public Class Form1
     End Function
     Public Function GetSelectedLabel() As String
 
-        ' Returns "none" when no selected node contains a known label. If several labels match,
-        ' the last one found wins.
+        ' Returns "none" when the selected node stands for no known label, and "" for the
+        ' "(no etiquetado)" node.
         Dim result As String = "none"
 
         For Each s As String In LabelManager.GetLabels
@@ -434,7 +437,7 @@ Partial Public Class Form1
 
                 If t.IsSelected Then
 
-                    If t.Text.Contains(s) Then
+                    If t.Text.Substring(0, t.Text.LastIndexOf("(")) = s Then
 
                         result = s
 

@@ -86,11 +86,15 @@ Partial Public Class Form1
         End If
 
         ' number_of_torrents_to_load counts the threads started, not the torrents loaded.
+        Dim loaders As New List(Of Threading.Thread)
         For Each torr In FileIO.FileSystem.GetDirectoryInfo(myTemporaryTorrentFolder).GetFiles
             Dim msTorr As Threading.Thread = New Threading.Thread(AddressOf LoadAddedTThread)
             msTorr.Start(torr)
+            loaders.Add(msTorr)
             number_of_torrents_to_load += 1
         Next
+        ' The saved torrents are registered before the watch folder and the command line add theirs.
+        loaders.ForEach(Sub(msTorr) msTorr.Join())
     End Sub
 
     ''' <summary>
@@ -144,7 +148,7 @@ Partial Public Class Form1
                 myTManager.Start()
         End Select
 
-        Dim lvi As New ListViewItem(GetTorrentIndexFromSave(myTManager))
+        Dim lvi As New ListViewItem("0" & GetTorrentIndexFromSave(myTManager))
         ' Tag holds InfoHash.ToString, not ToHex. getTorrentIndex, the label calls and
         ' GetTorrentObjectHandleByHash all match on this form.
         lvi.Tag = myTManager.Torrent.InfoHash.ToString

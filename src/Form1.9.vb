@@ -168,7 +168,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub OpenFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFolderToolStripMenuItem.Click
-        Process.Start(GetTorrentObjectHandleByHash(TorrentListView.SelectedItems(0).Tag).SavePath)
+        ' Like the Files tab's Abrir, a failure to open the folder is ignored.
+        Try
+            Process.Start(GetTorrentObjectHandleByHash(TorrentListView.SelectedItems(0).Tag).SavePath)
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub RecheckToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecheckToolStripMenuItem.Click

@@ -50,6 +50,23 @@ Public Class RulesTests
         Assert.IsTrue(f.LabelTree.Visible AndAlso f.LabelTree.Enabled, "the label tree can't be seen or used")
     End Sub
 
+    ' A node stands for its whole label name, and goes once no torrent has the label.
+    <Test>
+    Sub LabelNodesStandForWholeNames()
+        Dim f = Main, name = TorrentKit.Unique("Musica"), longer = name & " clasica"
+        Dim a = Add("lm", longer), b = Add("lm", name)
+        Expect(name & "(1)", Function() LabelNode(name)?.Text)
+        Assert.AreEqual(longer & "(1)", LabelNode(longer)?.Text)
+        SelectLabel(longer)
+        Assert.AreEqual("True,False", f.ShouldIColorItemBecauseItsLabelSelected(longer) & "," & f.ShouldIColorItemBecauseItsLabelSelected(name))
+        f.PauseAllWithThisLabelToolStripMenuItem.PerformClick()
+        Assert.AreEqual("Paused,Downloading", States(a, b))
+        SelectLabel(Nothing)
+        Pick(b)
+        f.ClearLabelToolStripMenuItem.PerformClick()
+        Expect(Nothing, Function() LabelNode(name), "a label no torrent has keeps its node")
+    End Sub
+
     <Test>
     Sub RemoveAllWithLabelRemovesItsRows()
         Dim f = Main, other = Add("all"), name = TorrentKit.Unique("All"), a = Add("all", name), b = Add("all", name)
@@ -78,6 +95,20 @@ Public Class RulesTests
     Sub FeedsSaveAndLoadBack()
         Dim url = Feed(TorrentKit.Unique("Saved"), 2), c = SaveAndLoad(url, "¡Mi feed!")
         Assert.AreEqual({"¡Mi feed!", url, "True", "20", "2"}, {c.Name, c.ParentURL, CStr(c.autodownload), CStr(c.Interval.TotalMinutes), CStr(c.RssC.Items.Count)})
+    End Sub
+
+    ' An empty channel is checked without failing; guids are compared by value.
+    <Test>
+    Sub CheckingAnEmptyChannel()
+        Dim title = TorrentKit.Unique("Vacio"), fm As New FeedsManager(title)
+        fm.AddNewFeed(New NewFeedParameters With {.url = Feed(title, 0)})
+        Dim c = fm.Channels.Single
+        Assert.DoesNotThrow(Sub() fm.CheckChannelByID(c.ID))
+        Feed(title, 2)
+        fm.CheckChannelByID(c.ID)
+        Assert.AreEqual(2, c.RssC.Items.Count)
+        Dim changed = GetType(FeedsManager).GetMethod("ListChanged", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Assert.IsFalse(CBool(changed.Invoke(fm, {c.RssC.Items, fm.GetChannelsFromURL(c.ParentURL)(0).Items})))
     End Sub
 
     <Test>

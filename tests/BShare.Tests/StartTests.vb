@@ -46,4 +46,28 @@ Public Class StartTests
         CollectionAssert.IsSubsetOf({"port!52300", "maxActiveTorrent!10", "savePath!" & home & "\descargas-BShare"}, settings)
     End Sub
 
+    ' A torrent given on the command line that the saved list already holds, as when a .torrent
+    ' added before is opened again: the program goes on (and says it is already added).
+    <Test>
+    Public Sub SavedTorrentGivenAgainAtStart()
+        Dim home = Path.Combine(Path.GetTempPath, K.Unique("home"))
+        Dim given = App.MakeTorrentFile(App.NewDataFolder(K.Unique("otra"), 3000))
+        Dim state = Path.Combine(home, ".config", "BShare", "ntm", K.Hex(given), "vs.as")
+        Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Path.Combine(TestContext.CurrentContext.TestDirectory, "BShare.exe"), given)) With {.UseShellExecute = False, .RedirectStandardError = True}
+        start.EnvironmentVariables("HOME") = home
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(home, ".config")
+        For Each run In {1, 2}
+            Using program = Process.Start(start)
+                Try
+                    ' Killed once its saved state is whole.
+                    If run = 1 Then App.WaitFor(Function() File.Exists(state) AndAlso File.ReadAllText(state).Contains("state!") AndAlso File.ReadAllText(state).EndsWith(vbLf), 60)
+                    If run = 2 AndAlso program.WaitForExit(15000) Then Assert.Fail("The program ended: " & program.StandardError.ReadToEnd)
+                Finally
+                    If Not program.HasExited Then program.Kill()
+                    program.WaitForExit()
+                End Try
+            End Using
+        Next
+    End Sub
+
 End Class

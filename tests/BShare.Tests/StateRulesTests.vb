@@ -77,29 +77,82 @@ Public Class StateRulesTests
         End Try
     End Sub
 
-    ' With maxActiveTorrent 1, of three torrents started after the others only the first runs.
+    ' With maxActiveTorrent 1 only the first row of the list keeps running, in the list's order.
     <Test>
     Public Sub TorrentsPastTheLimitAreStopped()
         Dim saved = SettingsManager.GetSettingStr("maxActiveTorrent")
         Try
             SettingsManager.SetSettingInt("maxActiveTorrent", 1)
             App.Restart()
-            Dim seeds = {K.Seeded(3000), K.Seeded(3000), K.Seeded(3000)}
-            ' Rows 0 and 1 are never stopped; these come first when the list is empty.
-            K.Drop(App.MakeTorrentFile(App.NewDataFolder(K.Unique("fill"), 100)), App.MakeTorrentFile(App.NewDataFolder(K.Unique("fill"), 100)))
-            App.Pump(3000)
-            App.Main.StopAllToolStripMenuItem.PerformClick()
-            For Each s In seeds
-                K.Drop(s)
-                K.Row(K.Tag(s))
+            App.WaitFor(Function() App.Main.TorrentListView.Items.Count = App.Main.torrents.Count)
+            App.Pump(1500)
+            ' An empty list numbers the new rows 00, 01 and 02.
+            For Each r In App.Main.TorrentListView.Items.Cast(Of ListViewItem).ToArray
+                K.SelectOnly(CStr(r.Tag))
+                Unconfirmed(AddressOf App.Main.RemoveFromListToolStripMenuItem.PerformClick)
             Next
+            Dim seeds = {K.Seeded(3000), K.Seeded(3000), K.Seeded(3000)}
+            K.Drop(seeds)
             K.WaitState(K.Tag(seeds(0)), "Seeding")
             K.WaitState(K.Tag(seeds(1)), "Stopped")
             K.WaitState(K.Tag(seeds(2)), "Stopped")
+            K.SelectOnly(K.Tag(seeds(2)))
+            App.Main.ToolStripButton7.PerformClick()
+            App.Main.ToolStripButton7.PerformClick()
+            For Each r As ListViewItem In App.Main.TorrentListView.Items
+                r.Selected = True
+            Next
+            App.Main.StartToolStripMenuItem.PerformClick()
+            K.WaitState(K.Tag(seeds(2)), "Seeding")
+            K.WaitState(K.Tag(seeds(0)), "Stopped")
+            K.WaitState(K.Tag(seeds(1)), "Stopped")
         Finally
             SettingsManager.SetSettingStr("maxActiveTorrent", saved)
             App.Restart()
         End Try
+    End Sub
+
+    ' A torrent added twice in one batch is refused; at the next start it comes back with its
+    ' state and number.
+    <Test>
+    Public Sub TorrentAddedAgainIsRefused()
+        Dim t = K.Seeded(3000), copy = Path.Combine(App.NewDataFolder("copia"), "copia.torrent")
+        File.Copy(t, copy)
+        Using box As New MessageCatcher
+            K.Drop(t, copy)
+            Assert.IsTrue(box.Saw("se encuentra añadido"), "in one batch")
+        End Using
+        K.WaitState(K.Tag(t), "Seeding")
+        K.SelectOnly(K.Tag(t))
+        App.Main.ToolStripButton2.PerformClick()
+        K.WaitState(K.Tag(t), "Stopped")
+        Dim number = K.Row(K.Tag(t)).Text
+        App.Restart()
+        App.Pump(1500)
+        Assert.AreEqual({number, "Stopped"}, {K.Row(K.Tag(t)).Text, K.Row(K.Tag(t)).SubItems(3).Text})
+        Assert.AreEqual(1, K.Rows(K.Tag(t)).Length)
+    End Sub
+
+    ' Magnet links given together, as on the command line, get rows numbered one after another.
+    <Test>
+    Public Sub MagnetsGivenTogetherGetTheirOwnNumbers()
+        Dim names = {K.Unique("mag"), K.Unique("mag"), K.Unique("mag")}
+        Dim files = names.Select(Function(n) App.MakeTorrentFile(App.NewDataFolder(n, 3000))).ToArray
+        Dim count = App.Main.TorrentListView.Items.Count
+        For i = 0 To 2
+            File.Copy(files(i), Path.Combine(Environment.GetEnvironmentVariable("BSHARE_CACHE"), names(i) & ".torrent"))
+        Next
+        For i = 0 To 2
+            App.Main.loadTorrentFromMagnet(New MonoTorrent.MagnetLink("magnet:?xt=urn:btih:" & K.Hex(files(i)) & "&dn=" & names(i)))
+        Next
+        CollectionAssert.AreEquivalent({"0" & count, "0" & (count + 1), "0" & (count + 2)}, files.Select(Function(f) K.Row(K.Tag(f)).Text))
+    End Sub
+
+    ' Abrir Carpeta with nothing to open the folder with leaves the program running.
+    <Test>
+    Public Sub OpenFolderFailureIsIgnored()
+        K.AddSeeding(K.Seeded(3000))
+        Assert.DoesNotThrow(AddressOf App.Main.OpenFolderToolStripMenuItem.PerformClick)
     End Sub
 
     ' Two torrents added together: down and up move the upper one a place down and back.
