@@ -278,7 +278,7 @@ Partial Public Class Form1
         Next
         ' A label no torrent has any more is not among GetLabels; its node goes with a count of 0.
         For Each n As TreeNode In LabelTree.Nodes(0).Nodes.Cast(Of TreeNode).ToArray
-            Dim nodelabel As String = n.Text.Substring(0, n.Text.LastIndexOf("("))
+            Dim nodelabel As String = GetNodeLabel(n)
             If n.Index > 0 And LabelManager.GetTorrentsHashesByLabel(nodelabel).Count = 0 Then UpdateLabelTreeItem(nodelabel, 0)
         Next
 
@@ -622,14 +622,21 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The node whose text is the name followed by "(count)" wins, and 0 is returned when none is.
-    ''' The "(no etiquetado)" node at index 0 stands for the empty label.
+    ''' The label a node stands for: its text before the last "(", so "name(count)" gives the name
+    ''' and the "(no etiquetado)" node at index 0 gives the empty label.
+    ''' </summary>
+    Function GetNodeLabel(ByVal node As TreeNode) As String
+        Return node.Text.Substring(0, node.Text.LastIndexOf("("))
+    End Function
+
+    ''' <summary>
+    ''' The node that stands for the name wins, and 0 is returned when none does.
     ''' </summary>
     Function getTreenodelabelindex(ByVal name As String) As Integer
 
         For Each i As TreeNode In LabelTree.Nodes(0).Nodes
 
-            If i.Text.Substring(0, i.Text.LastIndexOf("(")) = name Then
+            If GetNodeLabel(i) = name Then
 
 
                 Dim p As Integer = LabelTree.Nodes(0).Nodes.IndexOf(i)
@@ -650,7 +657,7 @@ Partial Public Class Form1
 
         For Each i As TreeNode In LabelTree.Nodes(0).Nodes
 
-            If i.Text.Substring(0, i.Text.LastIndexOf("(")) = name Then
+            If GetNodeLabel(i) = name Then
 
                 Islabelintreenode = True
 

@@ -402,9 +402,8 @@ Partial Public Class Form1
 
             If t.IsSelected Then
 
-                ' A node stands for the label before its "(count)". An empty label never counts as
-                ' selected, not even on the "(no etiquetado)" node.
-                If t.Text.Substring(0, t.Text.LastIndexOf("(")) = labeloftorrent And labeloftorrent IsNot "" Then
+                ' An empty label never counts as selected, not even on the "(no etiquetado)" node.
+                If GetNodeLabel(t) = labeloftorrent And labeloftorrent IsNot "" Then
 
                     result = True
 
@@ -437,7 +436,7 @@ Partial Public Class Form1
 
                 If t.IsSelected Then
 
-                    If t.Text.Substring(0, t.Text.LastIndexOf("(")) = s Then
+                    If GetNodeLabel(t) = s Then
 
                         result = s
 
