@@ -287,15 +287,20 @@ Partial Public Class Form1
         Loop
     End Sub
     Public Sub SetTorrentFirstAdded(ByVal hash As String)
-        Dim vs As New ValuesStore(Misc.MYDIR & "\times")
+        Dim vs As ValuesStore
         Dim saver = ""
         Dim temp As Date = Now
         ' Seven unpadded fields joined by "|": year, month, day, hour, minute, second,
         ' millisecond. GetTorrentFirstAdded splits on "|" and reads them in this same order.
         saver = temp.Year & "|" & temp.Month & "|" & temp.Day & "|" & temp.Hour & "|" & temp.Minute & "|" & temp.Second & "|" & temp.Millisecond
 
-        vs.AddKey(hash, saver)
-        vs.Save()
+        ' Loaders run on threads of their own: the store is read, added to and written under the
+        ' lock they share, so one thread does not write over another's entry.
+        SyncLock torrents
+            vs = New ValuesStore(Misc.MYDIR & "\times")
+            vs.AddKey(hash, saver)
+            vs.Save()
+        End SyncLock
 
         saver = Nothing
         temp = Nothing

@@ -148,6 +148,14 @@ Public Class StateRulesTests
         CollectionAssert.AreEquivalent({"0" & count, "0" & (count + 1), "0" & (count + 2)}, files.Select(Function(f) K.Row(K.Tag(f)).Text))
     End Sub
 
+    ' Torrents added at once, as magnets fetched on threads of their own, each keep their first-added date.
+    <Test>
+    Public Sub FirstAddedDatesSetTogetherAreAllKept()
+        Dim hashes = Enumerable.Range(0, 8).Select(Function(i) K.Unique("hash")).ToArray
+        Threading.Tasks.Parallel.ForEach(hashes, AddressOf App.Main.SetTorrentFirstAdded)
+        Assert.IsEmpty(hashes.Where(Function(h) App.Main.GetTorrentFirstAdded(h) = Nothing))
+    End Sub
+
     ' Abrir Carpeta with nothing to open the folder with leaves the program running.
     <Test>
     Public Sub OpenFolderFailureIsIgnored()
