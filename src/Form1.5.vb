@@ -253,10 +253,13 @@ Partial Public Class Form1
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, "0"))
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, "0"))
 
-        If GetLabelByTrackers(trackers.ToArray).Count = 0 Then LabelManager.AddLabelForTorrent(hashstring, "")
-        For Each s As String In GetLabelByTrackers(trackers.ToArray)
-            LabelManager.AddLabelForTorrent(hashstring, s)
-        Next
+        ' Loaders run on threads of their own: they add to the labels one at a time.
+        SyncLock LabelManager
+            If GetLabelByTrackers(trackers.ToArray).Count = 0 Then LabelManager.AddLabelForTorrent(hashstring, "")
+            For Each s As String In GetLabelByTrackers(trackers.ToArray)
+                LabelManager.AddLabelForTorrent(hashstring, s)
+            Next
+        End SyncLock
 
         Try
             litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, LabelManager.GetWellFormattedLabelString(hashstring)))

@@ -310,7 +310,11 @@ Partial Public Class Form1
     ''' Returns the default Date value when the hash has no entry.
     ''' </summary>
     Public Function GetTorrentFirstAdded(ByVal hash As String) As Date
-        Dim vs As New ValuesStore(Misc.MYDIR & "\times")
+        Dim vs As ValuesStore
+        ' Read under the lock SetTorrentFirstAdded writes under.
+        SyncLock torrents
+            vs = New ValuesStore(Misc.MYDIR & "\times")
+        End SyncLock
         If vs.KeyExist(hash) Then
             Dim temp As String() = CStr(vs.GetKey(hash)).Split("|")
             Dim dItem As New Date(CInt(temp.ElementAt(0)), CInt(temp.ElementAt(1)), CInt(temp.ElementAt(2)), CInt(temp.ElementAt(3)), CInt(temp.ElementAt(4)), CInt(temp.ElementAt(5)), CInt(temp.ElementAt(6)))

@@ -23,6 +23,16 @@ Public Class RulesTests
         Assert.Throws(Of ArgumentException)(Sub() l.RemoveLabelForTorrent("h9", "a"))
     End Sub
 
+    ' Rows added at once, as by magnets fetched on threads of their own, each get their labels and row.
+    <Test>
+    Sub LabelsAddedTogetherAreAllKept()
+        Dim f = Main, hashes = Enumerable.Range(0, 256).Select(Function(i) TorrentKit.Unique("hash")).ToArray
+        Threading.Tasks.Parallel.ForEach(hashes, Sub(h) f.AddTorrentItemASY(h, 0, h, "0", "0", "Stopped", New List(Of String) From {Tracker}))
+        For Each h In hashes
+            TorrentKit.Row(h)
+        Next
+    End Sub
+
     ' Selects the filter: T/F for downloading idle, at 5 B/s, seeding idle, up at 5 B/s, paused.
     Private Function Coloured(node As TreeNode) As String
         Dim f = Main

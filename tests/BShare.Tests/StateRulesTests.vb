@@ -148,11 +148,15 @@ Public Class StateRulesTests
         CollectionAssert.AreEquivalent({"0" & count, "0" & (count + 1), "0" & (count + 2)}, files.Select(Function(f) K.Row(K.Tag(f)).Text))
     End Sub
 
-    ' Torrents added at once, as magnets fetched on threads of their own, each keep their first-added date.
+    ' Torrents added at once, as magnets fetched on threads of their own, each keep their first-added date
+    ' while the others read theirs.
     <Test>
     Public Sub FirstAddedDatesSetTogetherAreAllKept()
-        Dim hashes = Enumerable.Range(0, 8).Select(Function(i) K.Unique("hash")).ToArray
-        Threading.Tasks.Parallel.ForEach(hashes, AddressOf App.Main.SetTorrentFirstAdded)
+        Dim f = App.Main, hashes = Enumerable.Range(0, 32).Select(Function(i) K.Unique("hash")).ToArray
+        Threading.Tasks.Parallel.ForEach(hashes, Sub(h)
+                                                     f.SetTorrentFirstAdded(h)
+                                                     Array.ForEach(hashes, Sub(o) f.GetTorrentFirstAdded(o))
+                                                 End Sub)
         Assert.IsEmpty(hashes.Where(Function(h) App.Main.GetTorrentFirstAdded(h) = Nothing))
     End Sub
 
