@@ -253,13 +253,10 @@ Partial Public Class Form1
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, "0"))
         litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, "0"))
 
-        ' Loaders run on threads of their own: they add to the labels one at a time.
-        SyncLock LabelManager
-            If GetLabelByTrackers(trackers.ToArray).Count = 0 Then LabelManager.AddLabelForTorrent(hashstring, "")
-            For Each s As String In GetLabelByTrackers(trackers.ToArray)
-                LabelManager.AddLabelForTorrent(hashstring, s)
-            Next
-        End SyncLock
+        If GetLabelByTrackers(trackers.ToArray).Count = 0 Then LabelManager.AddLabelForTorrent(hashstring, "")
+        For Each s As String In GetLabelByTrackers(trackers.ToArray)
+            LabelManager.AddLabelForTorrent(hashstring, s)
+        Next
 
         Try
             litem.SubItems.Add(New ListViewItem.ListViewSubItem(litem, LabelManager.GetWellFormattedLabelString(hashstring)))

@@ -218,19 +218,21 @@ Public Class LabelsLogic
 
     ''' <summary>
     ''' Each hash has at most one handler. H only serves to probe for an existing one and is
-    ''' kept only when the hash is new.
+    ''' kept only when the hash is new. Loaders on threads of their own add one at a time.
     ''' </summary>
     Public Sub AddLabelForTorrent(hash As String, label As String)
 
         Dim H As New TLabelH(hash)
-        If IsLabelHandlerAlreadyExist(H) Then
+        SyncLock list_of_torrent_hashes
+            If IsLabelHandlerAlreadyExist(H) Then
 
-            GetLabelHandler(hash).AddLabel(label)
+                GetLabelHandler(hash).AddLabel(label)
 
-        Else
-            H.AddLabel(label)
-            list_of_torrent_hashes.Add(H)
-        End If
+            Else
+                H.AddLabel(label)
+                list_of_torrent_hashes.Add(H)
+            End If
+        End SyncLock
     End Sub
     ''' <summary>
     ''' An unknown hash throws ArgumentException. An absent label on a known hash is a no-op,
