@@ -106,7 +106,13 @@ Partial Public Class Form1
     ''' </summary>
     ''' <param name="path">Ruta completa del archivo torrent que vamos a cargar</param>
     Public Sub LoadTorrent(path As String)
-        Dim torrent As Torrent = Torrent.Load(path)
+        Dim torrent As Torrent
+        Try
+            torrent = Torrent.Load(path)
+        Catch ex As Exception
+            MsgBox("Error mientras se abre el fichero torrent: " & ex.Message)
+            Return
+        End Try
 
         ' Hashes still being removed cannot be added again until the removal finishes.
         If beingRemoved.Contains(torrent.InfoHash.ToHex()) Then
@@ -189,7 +195,7 @@ Partial Public Class Form1
 
 
     Public Sub loadTorrentFromMagnet(ByVal cookie As MagnetLink)
-        ' The download runs off the UI thread, and any failure is swallowed inside the fetcher.
+        ' The download runs off the UI thread, and the fetcher writes any failure to the log.
         Dim magLoader As New Thread(AddressOf TorrageMagnetFetcher)
         magLoader.Start(cookie)
     End Sub
@@ -206,6 +212,7 @@ Partial Public Class Form1
             Misc.DownloadGZIPFile(url, magnetFile)
             LoadTorrent(magnetFile)
         Catch ex As Exception
+            AppendLogLine(TimeStamp() & "Error descargando el torrent del magnet " & cookie.Name & " : " & ex.Message)
         End Try
     End Sub
     ''' <summary>

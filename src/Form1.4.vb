@@ -697,13 +697,9 @@ Partial Public Class Form1
 
     End Sub
 
-    ''' <summary>
-    ''' The sum is an Integer. Totals above 2,147,483,647 bytes raise OverflowException under Visual
-    ''' Basic's default overflow checking.
-    ''' </summary>
-    Function GetSessionTotalUploaded() As Integer
+    Function GetSessionTotalUploaded() As Long
 
-        Dim fullUploaded As Integer = 0
+        Dim fullUploaded As Long = 0
 
         For Each t As TorrentManager In engine.Torrents
 

@@ -13,9 +13,9 @@ Partial Public Class Form1
     ''' These totals add up Monitor counters over every torrent in the engine, so they cover the
     ''' current session only.
     ''' </summary>
-    Public Function GetSessionTotalDownloaded() As Integer
+    Public Function GetSessionTotalDownloaded() As Long
 
-        Dim total As Integer = 0
+        Dim total As Long = 0
         For Each t As MonoTorrent.Client.TorrentManager In engine.Torrents
             total += t.Monitor.DataBytesDownloaded
         Next
@@ -24,9 +24,9 @@ Partial Public Class Form1
 
     End Function
 
-    Public Function GetSessionPTotalDownloaded() As Integer
+    Public Function GetSessionPTotalDownloaded() As Long
 
-        Dim total As Integer = 0
+        Dim total As Long = 0
         For Each t As MonoTorrent.Client.TorrentManager In engine.Torrents
             total += t.Monitor.ProtocolBytesDownloaded
         Next
@@ -35,9 +35,9 @@ Partial Public Class Form1
 
     End Function
 
-    Public Function GetSessionPTotalUploaded() As Integer
+    Public Function GetSessionPTotalUploaded() As Long
 
-        Dim total As Integer = 0
+        Dim total As Long = 0
         For Each t As MonoTorrent.Client.TorrentManager In engine.Torrents
             total += t.Monitor.ProtocolBytesUploaded
         Next
@@ -122,7 +122,7 @@ Partial Public Class Form1
     ''' Reads the per-torrent upload total kept in MYDIR\tup, keyed by the hash string. An unknown
     ''' hash gives 0.
     ''' </summary>
-    Public Function GetTotalUploadedForATorrent(hashstr As String) As Integer
+    Public Function GetTotalUploadedForATorrent(hashstr As String) As Long
 
         Dim store As New ValuesStore(MYDIR & "\tup")
 
@@ -132,7 +132,7 @@ Partial Public Class Form1
 
     End Function
 
-    Public Sub SaveTotalUploadedForTorrent(hashstr As String, total As Integer)
+    Public Sub SaveTotalUploadedForTorrent(hashstr As String, total As Long)
 
 
         ' The value passed in is added to the stored total, not written over it. For example, a
@@ -482,8 +482,8 @@ Partial Public Class Form1
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Every close request is cancelled first. The window closes only through End or the later
-        ' Me.Close call, after the engine has been shut down.
+        ' Every close request is cancelled first. The window closes only through End, or, for a
+        ' close the user did not ask for, by letting this close go on once the engine is shut down.
         e.Cancel = True
 
         ' On a user close with "minimizeapp" on, the window is only hidden and torrents keep
@@ -508,7 +508,7 @@ Partial Public Class Form1
 
             ShutdownEngine()
             NotifyIcon1.Visible = False
-            Me.Close()
+            e.Cancel = False
 
         End If
 

@@ -65,8 +65,8 @@ Partial Public Class Form1
     End Sub
     Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
-        ' The try wraps the whole loop, so one failing file stops the files dropped after it from
-        ' loading.
+        ' LoadTorrent reports a file it cannot read itself, so the files dropped after it still
+        ' load.
         Try
             For Each arc As String In files
                 LoadTorrent(arc)

@@ -328,11 +328,11 @@ Public Class LabelsLogic
             For Each xx As String In GetLabelHandler(hash).Labels
                 If xx = "" Then
 
-                ElseIf (list.IndexOf(xx) = list.Count - 1) Then
+                ElseIf resultText.Length = 0 Then
                     resultText.Append(xx)
                 Else
-                    resultText.Append(xx)
                     resultText.Append(",")
+                    resultText.Append(xx)
                 End If
             Next
             Return resultText.ToString

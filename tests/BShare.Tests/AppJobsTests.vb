@@ -166,6 +166,16 @@ Public Class AppJobsTests
         StringAssert.Contains(url, GetSettingStr("feednov"))
         Expect("Seeding", Function() StateOf(h))
         Expect(2, Function() FeedItems(name))
+        ' An exit the user did not ask for (system shutdown, Application.Exit) closes the window
+        ' after one shutdown, even with "minimizeapp" set.
+        SetSettingBool("minimizeapp", True)
+        Dim f = Main, closings = 0
+        AddHandler f.FormClosing, Sub() closings += 1
+        Application.Exit()
+        SetSettingBool("minimizeapp", False)
+        Assert.AreEqual({"1", "True"}, {CStr(closings), CStr(f.IsDisposed)})
+        API.IsRunning = False
+        Expect("Seeding", Function() StateOf(h))
     End Sub
 
 End Class

@@ -32,6 +32,15 @@ Public Class TorrentJobsTests
         End Using
         App.Pump(1500)
         Assert.AreEqual(1, K.Rows(K.Tag(a)).Length)
+        ' A file that isn't a torrent, dropped with one that is: it is reported, the other loads.
+        Dim bad = Path.Combine(Path.GetDirectoryName(a), K.Unique("roto") & ".torrent")
+        File.WriteAllText(bad, "no es un torrent")
+        Dim good = App.MakeTorrentFile(App.NewDataFolder(K.Unique("add"), 3000))
+        Using box As New MessageCatcher
+            K.Drop(bad, good)
+            Assert.IsTrue(box.Saw("Error mientras se abre el fichero torrent"))
+        End Using
+        K.Row(K.Tag(good))
     End Sub
 
     ' Job 3: label, trackers, settings, file priority, state and fast resume come back at
@@ -61,6 +70,10 @@ Public Class TorrentJobsTests
         ' Data gone before the exit: only the fast resume data can still say it is complete.
         File.Delete(K.Manager(a).Torrent.Files(0).FullPath)
         K.WaitState(b, "Stopped")
+        ' An upload total past 2 GB, as long seeding leaves, is kept through the exit and shown.
+        Dim tup As New ValuesStore(K.InMyDir("tup"))
+        tup.AddKey(a, "3000000000")
+        tup.Save()
 
         App.Restart()
 
@@ -73,6 +86,10 @@ Public Class TorrentJobsTests
         CollectionAssert.Contains(K.Trackers(m), "http://127.0.0.1:1/announce")
         App.Pump(2500)
         Assert.AreEqual("Stopped", K.Row(b).SubItems(3).Text)
+        Assert.AreEqual("3000000000", New ValuesStore(K.InMyDir("tup")).GetKey(a))
+        K.SelectOnly(a)
+        App.Main.TabControl1.SelectedIndex = 0
+        App.WaitFor(Function() App.Main.H_LABEL_TOTALUPLOADED.Text = Misc.FormatSizeString(3000000000L))
     End Sub
 
     ' Job 4: the magnet dialog refuses a text that isn't a magnet link, then the
