@@ -16,7 +16,9 @@ Public Class FileMapper
             ' Points stored for the old scale are dropped, so pieces must be painted after Maximum
             ' is set.
             il.Clear()
-            PaintMe(Me.CreateGraphics)
+            Using g As Graphics = Me.CreateGraphics
+                PaintMe(g)
+            End Using
         End Set
     End Property
     Public Property PanelBackColor() As Color
@@ -25,11 +27,15 @@ Public Class FileMapper
         End Get
         Set(ByVal value As Color)
             bc = value
-            PaintMe(Me.CreateGraphics)
+            Using g As Graphics = Me.CreateGraphics
+                PaintMe(g)
+            End Using
         End Set
     End Property
     Public Sub Empty()
-        Me.CreateGraphics.FillRegion(Brushes.White, New Region(New Rectangle(0, 0, Me.Width, Me.Height)))
+        Using g As Graphics = Me.CreateGraphics
+            g.FillRectangle(Brushes.White, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub UserControl1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
@@ -43,7 +49,9 @@ Public Class FileMapper
         ' 731 px over 100 pieces gives 7 + 1 = 8.
         Dim act As Integer = (Fix(Me.Width / maxim) + 1)
         For Each mppoint As MapPoint In il
-            e.FillRectangle(New SolidBrush(mppoint._C), GetRelativePoint(mppoint._I), 0, act, Me.Height)
+            Using b As New SolidBrush(mppoint._C)
+                e.FillRectangle(b, GetRelativePoint(mppoint._I), 0, act, Me.Height)
+            End Using
         Next
     End Sub
 
@@ -55,7 +63,9 @@ Public Class FileMapper
         ' Kept so Paint and Resize can redraw the stripe later.
         il.Add(mp)
         Dim act As Integer = (Fix(Me.Width / maxim) + 1)
-        Me.CreateGraphics.FillRectangle(New SolidBrush(c), GetRelativePoint(x), 0, act, Me.Height)
+        Using g As Graphics = Me.CreateGraphics, b As New SolidBrush(c)
+            g.FillRectangle(b, GetRelativePoint(x), 0, act, Me.Height)
+        End Using
     End Sub
 
     Private Function GetRelativePoint(ByVal i As Integer) As Integer
@@ -65,7 +75,9 @@ Public Class FileMapper
 
     Private Sub PieceIndexView_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Empty()
-        PaintMe(Me.CreateGraphics)
+        Using g As Graphics = Me.CreateGraphics
+            PaintMe(g)
+        End Using
     End Sub
 
     Private Sub FileMapper_Load(sender As Object, e As EventArgs) Handles MyBase.Load

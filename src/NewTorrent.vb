@@ -14,8 +14,9 @@ Public Class NewTorrent
             Me.source.Text = fbd.SelectedPath
             Me.tname.Text = FileIO.FileSystem.GetDirectoryInfo(Me.source.Text).Name
             ' The default output sits beside the source folder, e.g. C:\data\music gives
-            ' C:\data\music.torrent.
-            Me.dest.Text = FileIO.FileSystem.GetDirectoryInfo(fbd.SelectedPath).Parent.FullName + "\" + Me.tname.Text + ".torrent"
+            ' C:\data\music.torrent. A drive root has no folder above it, so none is offered.
+            Dim parent As DirectoryInfo = FileIO.FileSystem.GetDirectoryInfo(fbd.SelectedPath).Parent
+            Me.dest.Text = If(parent Is Nothing, "", parent.FullName + "\" + Me.tname.Text + ".torrent")
 
 
             Dim tc As New TorrentCreator
@@ -57,7 +58,7 @@ Public Class NewTorrent
                 ' Control values are copied into TMakeArg here so the worker never reads the form.
                 ' Disabling Go stops a second RunWorkerAsync while the worker is busy, which would
                 ' throw.
-                Me.BackgroundWorker1.RunWorkerAsync(New TMakeArg(Me.tname.Text, Me.source.Text, Me.comments.Text, Me.dest.Text, getTracker(), Me.isprivate.Checked))
+                Me.BackgroundWorker1.RunWorkerAsync(New TMakeArg(Me.tname.Text, Me.source.Text, Me.comments.Text, Me.dest.Text, getTracker(), Me.isprivate.Checked, Me.ignoreHidden.Checked))
                 Me.Button4.Enabled = False
             End If
         End If
@@ -89,7 +90,8 @@ Public Class NewTorrent
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.BackgroundWorker1.CancelAsync()
-        Me.Button4.Enabled = True
+        ' A busy worker cannot be started again; RunWorkerCompleted gives Go back once it stops.
+        Me.Button4.Enabled = Not Me.BackgroundWorker1.IsBusy
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
@@ -103,7 +105,7 @@ Public Class NewTorrent
         ' e.Argument is an Object, so the members below are bound at run time. Any other argument
         ' type writes no file.
         If TypeOf e.Argument Is TMakeArg Then
-            tfs = New TorrentFileSource(e.Argument.Source)
+            tfs = New TorrentFileSource(e.Argument.Source, e.Argument.IgnoreHidden)
             ' Progress values are fixed steps, not measured work.
             Me.BackgroundWorker1.ReportProgress(10)
 
@@ -119,12 +121,20 @@ Public Class NewTorrent
             tc.Announces.Add(e.Argument.Trackers)
             Me.BackgroundWorker1.ReportProgress(30)
 
+            ' A cancel asked for before this point writes no file.
+            If Me.BackgroundWorker1.CancellationPending Then
+                e.Cancel = True
+                Return
+            End If
+
             ' FileMode.Create overwrites an existing file.
             stream = New FileStream(e.Argument.Destination, FileMode.Create)
             Me.BackgroundWorker1.ReportProgress(80)
-            tc.Create(tfs, stream)
-            
-            stream.Close()
+            Try
+                tc.Create(tfs, stream)
+            Finally
+                stream.Close()
+            End Try
             Me.BackgroundWorker1.ReportProgress(100)
         End If
     End Sub
@@ -135,6 +145,12 @@ Public Class NewTorrent
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
+        ' A cancelled or failed run has no torrent to load; the form stays open and Go comes back.
+        If e.Cancelled Or e.Error IsNot Nothing Then
+            If e.Error IsNot Nothing Then MsgBox("Error mientras se crea el torrent: " & e.Error.Message)
+            Me.Button4.Enabled = True
+            Return
+        End If
         Form1.LoadNewMadeTorrent(Me.dest.Text, Me.source.Text)
         Me.Close()
     End Sub

@@ -24,7 +24,9 @@ Public Class PieceIndexView
             maxim = value
             ' Main points are dropped when the maximum changes; sub points are kept.
             il = New List(Of Integer)
-            PaintMe(CreateGraphics)
+            Using g As Graphics = CreateGraphics()
+                PaintMe(g)
+            End Using
         End Set
     End Property
     Public Property PanelBackColor As Color
@@ -33,7 +35,9 @@ Public Class PieceIndexView
         End Get
         Set(value As Color)
             bc = value
-            PaintMe(CreateGraphics)
+            Using g As Graphics = CreateGraphics()
+                PaintMe(g)
+            End Using
         End Set
     End Property
     Public Property Points As List(Of Integer)
@@ -49,7 +53,9 @@ Public Class PieceIndexView
         If i > maxim Then Throw New ArgumentException("Point cannot be bigger than maximum")
         If il.IndexOf(i) = -1 Then
             il.Add(i)
-            PaintPoint(CreateGraphics, i)
+            Using g As Graphics = CreateGraphics()
+                PaintPoint(g, i)
+            End Using
         End If
     End Sub
     Public Sub AddSubPoint(ByVal i As Integer)
@@ -58,18 +64,24 @@ Public Class PieceIndexView
         ' list are added again.
         If il.IndexOf(i) = -1 Then
             il2.Add(i)
-            PaintSubPoint(CreateGraphics, i)
+            Using g As Graphics = CreateGraphics()
+                PaintSubPoint(g, i)
+            End Using
         End If
     End Sub
     Public Sub FakeFill()
         ' The list is emptied, so the next Paint draws no filled pieces.
         il.Clear()
-        CreateGraphics.FillRegion(brush, New Region(New Rectangle(0, 0, Width, Height)))
+        Using g As Graphics = CreateGraphics()
+            g.FillRectangle(brush, 0, 0, Width, Height)
+        End Using
     End Sub
     Public Sub Empty()
         il.Clear()
         il2.Clear()
-        CreateGraphics.FillRegion(Brushes.White, New Region(New Rectangle(0, 0, Width, Height)))
+        Using g As Graphics = CreateGraphics()
+            g.FillRectangle(Brushes.White, 0, 0, Width, Height)
+        End Using
     End Sub
     Private Sub UserControl1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         PaintMe(e.Graphics)
@@ -105,8 +117,10 @@ Public Class PieceIndexView
     End Function
 
     Private Sub PieceIndexView_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
-        ' Both lists are cleared, so the strip is blank after every resize.
-        Empty()
-        PaintMe(CreateGraphics)
+        ' The strip is blanked and its kept points are drawn again at the new size.
+        Using g As Graphics = CreateGraphics()
+            g.FillRectangle(Brushes.White, 0, 0, Width, Height)
+            PaintMe(g)
+        End Using
     End Sub
 End Class

@@ -132,9 +132,8 @@ Public Class Searcher
             Else
                 rs = splitted.ElementAt(splitted.Count - 1)
             End If
-            ' Unlike the GetFileInfo branch, this keeps only the text before the first dot, e.g.
-            ' "movie.part1.mkv" gives "movie".
-            Return rs.Split(".").ElementAt(0)
+            ' Like the GetFileInfo branch, this keeps the whole name, e.g. "movie.part1.mkv".
+            Return rs
         End Try
 
     End Function
@@ -373,6 +372,7 @@ Public Class Searcher
 
             End With
         End If
+        ts.Dispose()
     End Sub
 
     Private Sub Searcher_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -41,11 +41,17 @@ Public Class npb
     End Property
     Public Sub RePaint()
         ' White covers the whole control first, so lowering Value leaves no old fill behind.
-        CreateGraphics.FillRegion(Brushes.White, New Region(New Rectangle(0, 0, Width, Height)))
-        CreateGraphics.FillRegion(Brush, New Region(New Rectangle(0, 0, GetW, Height)))
-        ' Text uses each channel's complement of the fill colour and starts 10 units of Maximum
-        ' in, e.g. width 150, maximum 100 gives x 15.
-        If UserText <> "" Then CreateGraphics.DrawString(UserText, Font, New SolidBrush(System.Drawing.Color.FromArgb(Not Color.R, Not Color.G, Not Color.B)), CInt(10 * Width / _maximum), 0)
+        Using g As Graphics = CreateGraphics()
+            g.FillRectangle(Brushes.White, 0, 0, Width, Height)
+            g.FillRectangle(Brush, 0, 0, GetW, Height)
+            ' Text uses each channel's complement of the fill colour and starts 10 units of Maximum
+            ' in, e.g. width 150, maximum 100 gives x 15.
+            If UserText <> "" Then
+                Using textBrush As New SolidBrush(System.Drawing.Color.FromArgb(Not Color.R, Not Color.G, Not Color.B))
+                    g.DrawString(UserText, Font, textBrush, CInt(10 * Width / _maximum), 0)
+                End Using
+            End If
+        End Using
     End Sub
     Public Function GetW() As Integer
         ' Division yields a Double that is rounded on return, e.g. value 50, width 150, maximum

@@ -115,8 +115,9 @@ Public Class TorrentJobsTests
         Assert.IsTrue(K.InMttf(t))
     End Sub
 
-    ' Job 5: Nuevo Torrent refuses an empty name, then writes the .torrent with its
-    ' tracker, comment and private flag, adds it and seeds it from the source folder.
+    ' Job 5: Nuevo Torrent refuses an empty name and reports a destination it can't write,
+    ' then writes the .torrent with its tracker, comment and private flag, adds it and seeds it
+    ' from the source folder.
     <Test>
     Public Sub CreateTorrentAndSeedIt()
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
@@ -136,7 +137,20 @@ Public Class TorrentJobsTests
         End Using
         Assert.IsFalse(File.Exists(dest))
         nt.tname.Text = "nuevo"
+        ' A destination that can't be written is reported and the form stays.
+        nt.dest.Text = Path.Combine(source & "-no-existe", "nuevo.torrent")
+        Using box As New MessageCatcher
+            nt.Button4.PerformClick()
+            App.WaitFor(Function() box.Saw("Error mientras se crea el torrent"))
+        End Using
+        App.WaitFor(Function() nt.Button4.Enabled)
+        ' Go, Cancel and Go again at once: Go waits for the worker to stop.
+        nt.dest.Text = dest
         nt.Button4.PerformClick()
+        nt.Button3.PerformClick()
+        nt.Button4.PerformClick()
+        App.WaitFor(Function() nt.Button4.Enabled OrElse Not nt.Visible)
+        If nt.Visible Then nt.Button4.PerformClick()
         App.WaitFor(Function() File.Exists(dest) AndAlso Not nt.Visible, 30)
         Dim made = Torrent.Load(dest)
         Assert.AreEqual("nuevo", made.Name)
