@@ -1,5 +1,6 @@
-' Stand-in for the RSS reader library BShare's feed engine uses (FeedsManager.vb, Form1.8.vb):
-' reads an RSS 2.0 document from an http(s) URL or a local file into channels and items.
+' Stand-in for the RSS reader library BShare's feed engine uses (FeedsManager.vb,
+' Form1.FeedsAndLabels.vb): reads an RSS 2.0 document from an http(s) URL or a local file into
+' channels and items.
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Net
