@@ -1,9 +1,9 @@
 ''' <summary>
-''' Asks for a new RSS feed. The caller reads the boxes and Intervd when the dialog returns OK.
+''' Asks for a new RSS feed. The caller reads the boxes and Interval when the dialog returns OK.
 ''' </summary>
 Public Class AddNewFeed
 
-    Public Intervd As TimeSpan
+    Public Interval As TimeSpan
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         cutomName.Enabled = CheckBox1.Checked
@@ -20,7 +20,7 @@ Public Class AddNewFeed
             feedURLtextbox.Focus()
             Exit Sub
         End If
-        Intervd = TimeSpan.FromMinutes(NumericUpDown1.Value)
+        Interval = TimeSpan.FromMinutes(NumericUpDown1.Value)
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

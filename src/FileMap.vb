@@ -23,10 +23,10 @@ Public Class FileMap
             For Each p As Integer In GetAllPoints(f.StartPieceIndex, f.EndPieceIndex)
                 FileMapper1.PaintPoint(p, c)
             Next
-            Me.ListView1.Items.Add(GtLegendKey(c, FileIO.FileSystem.GetFileInfo(f.FullPath).Name))
+            Me.ListView1.Items.Add(GetLegendKey(c, FileIO.FileSystem.GetFileInfo(f.FullPath).Name))
         Next
     End Sub
-    Public Function GtLegendKey(ByVal c As Color, ByVal name As String) As ListViewItem
+    Public Function GetLegendKey(ByVal c As Color, ByVal name As String) As ListViewItem
         Dim lvi As ListViewItem = New ListViewItem(name)
         lvi.BackColor = c
         ' Not on each Byte gives 255 minus the channel, so the text is the inverse color: 200

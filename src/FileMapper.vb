@@ -49,8 +49,8 @@ Public Class FileMapper
         ' 731 px over 100 pieces gives 7 + 1 = 8.
         Dim act As Integer = (Fix(Me.Width / maxim) + 1)
         For Each mppoint As MapPoint In il
-            Using b As New SolidBrush(mppoint._C)
-                e.FillRectangle(b, GetRelativePoint(mppoint._I), 0, act, Me.Height)
+            Using b As New SolidBrush(mppoint.Color)
+                e.FillRectangle(b, GetRelativePoint(mppoint.Index), 0, act, Me.Height)
             End Using
         Next
     End Sub
@@ -58,8 +58,8 @@ Public Class FileMapper
     Public Sub PaintPoint(ByVal x As Integer, ByVal c As Color)
         Me.BackColor = bc
         Dim mp As New MapPoint
-        mp._C = c
-        mp._I = x
+        mp.Color = c
+        mp.Index = x
         ' Kept so Paint and Resize can redraw the stripe later.
         il.Add(mp)
         Dim act As Integer = (Fix(Me.Width / maxim) + 1)
@@ -85,6 +85,6 @@ Public Class FileMapper
 End Class
 
 Public Class MapPoint
-    Public _C As Color
-    Public _I As Integer
+    Public Color As Color
+    Public Index As Integer
 End Class

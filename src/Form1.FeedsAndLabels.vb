@@ -18,8 +18,8 @@ Partial Public Class Form1
             Dim tm As MonoTorrent.Client.TorrentManager = Me.GetTorrentObjectHandleByHash(TorrentListView.Items.Item(TorrentListView.SelectedIndices(0)).Tag)
             ' A new download bar opens on every click, even if one is already open for the
             ' same torrent.
-            Dim FloatingTSo As New FloatingTS(tm)
-            FloatingTSo.Show()
+            Dim floatingBar As New FloatingTS(tm)
+            floatingBar.Show()
 
         End If
     End Sub
@@ -36,16 +36,16 @@ Partial Public Class Form1
 
     Private Sub AddNewFeedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddNewFeedToolStripMenuItem.Click
 
-        Dim AddFeeDo As New AddNewFeed
+        Dim addFeedDialog As New AddNewFeed
 
-        If AddFeeDo.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If addFeedDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             Dim params As New NewFeedParameters
 
 
-            params.url = AddFeeDo.feedURLtextbox.Text
-            If AddFeeDo.CheckBox1.Checked = True Then
-                params.name = AddFeeDo.cutomName.Text
+            params.url = addFeedDialog.feedURLtextbox.Text
+            If addFeedDialog.CheckBox1.Checked = True Then
+                params.name = addFeedDialog.cutomName.Text
             Else
                 ' With the custom-name box unchecked, an empty name is passed on.
                 params.name = ""
@@ -53,8 +53,8 @@ Partial Public Class Form1
             End If
 
 
-            params.auto = AddFeeDo.CheckBox2.Checked
-            params.interval = AddFeeDo.Intervd
+            params.auto = addFeedDialog.CheckBox2.Checked
+            params.interval = addFeedDialog.Interval
 
 
             ' AddNewFeed runs on a separate thread, so the UI thread does not wait on it;
@@ -85,25 +85,25 @@ Partial Public Class Form1
 
                 ' Two separate items are needed: a ToolStripItem has only one owner, and
                 ' adding it to a second collection removes it from the first.
-                Dim KKo As New ToolStripMenuItem(c.Name)
-                Dim KKo2 As New ToolStripMenuItem(c.Name)
+                Dim removeFeedItem As New ToolStripMenuItem(c.Name)
+                Dim checkFeedItem As New ToolStripMenuItem(c.Name)
 
                 ' Item titles are listed only under the check menu; these child entries carry
                 ' no Tag.
                 For Each netoitem As Rss.RssItem In c.RssC.Items
-                    KKo2.DropDownItems.Add(netoitem.Title)
+                    checkFeedItem.DropDownItems.Add(netoitem.Title)
                 Next
                 ' The channel ID in Tag is what the remove and check click handlers pass back
                 ' to the engine.
-                KKo.Tag = c.ID
-                KKo2.Tag = c.ID
+                removeFeedItem.Tag = c.ID
+                checkFeedItem.Tag = c.ID
                 ' Mono raises no DropDownItemClicked for an item that has its own submenu, so the
                 ' channel's Click starts the check too.
-                AddHandler KKo2.Click, Sub(item, args) CheckFeedToolStripMenuItem_DropDownItemClicked(CheckFeedToolStripMenuItem, New ToolStripItemClickedEventArgs(item))
+                AddHandler checkFeedItem.Click, Sub(item, args) CheckFeedToolStripMenuItem_DropDownItemClicked(CheckFeedToolStripMenuItem, New ToolStripItemClickedEventArgs(item))
 
 
-                RemoveFeedToolStripMenuItem.DropDownItems.Add(KKo)
-                CheckFeedToolStripMenuItem.DropDownItems.Add(KKo2)
+                RemoveFeedToolStripMenuItem.DropDownItems.Add(removeFeedItem)
+                CheckFeedToolStripMenuItem.DropDownItems.Add(checkFeedItem)
 
             Next
 
@@ -122,9 +122,9 @@ Partial Public Class Form1
 
     Private Sub CheckFeedToolStripMenuItem_DropDownItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles CheckFeedToolStripMenuItem.DropDownItemClicked
 
-        Dim thread_resultsr1 As New Thread(AddressOf Me.feedo.CheckChannelByID)
+        Dim checkThread As New Thread(AddressOf Me.feedo.CheckChannelByID)
         ' The Tag is converted to String before being handed to the thread as its argument.
-        thread_resultsr1.Start(CStr(e.ClickedItem.Tag))
+        checkThread.Start(CStr(e.ClickedItem.Tag))
 
 
     End Sub

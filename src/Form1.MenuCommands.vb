@@ -325,17 +325,17 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ChangeColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeColorToolStripMenuItem.Click
-        Dim colzer As New ColorDialog
-        If colzer.ShowDialog = Windows.Forms.DialogResult.OK Then
-            PieceIndexView1.BrushColor = colzer.Color
+        Dim pieceColorDialog As New ColorDialog
+        If pieceColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            PieceIndexView1.BrushColor = pieceColorDialog.Color
             ' The colour is stored as a string under "pivColor" so the piece view colour can be
             ' restored later.
-            SettingsManager.SetSettingStr("pivColor", ColorToString(colzer.Color))
+            SettingsManager.SetSettingStr("pivColor", ColorToString(pieceColorDialog.Color))
             ' Byte Not gives 255 minus each channel, so the bar gets the inverse of the chosen
             ' colour. For example, (200, 30, 90) becomes (55, 225, 165).
-            Npb1.Color = Color.FromArgb(Not colzer.Color.R, Not colzer.Color.G, Not colzer.Color.B)
+            Npb1.Color = Color.FromArgb(Not pieceColorDialog.Color.R, Not pieceColorDialog.Color.G, Not pieceColorDialog.Color.B)
         End If
-        colzer.Dispose()
+        pieceColorDialog.Dispose()
     End Sub
 
     Private Sub labelListMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles labelListMenu.Opening

@@ -88,13 +88,13 @@ Partial Public Class Form1
         ' number_of_torrents_to_load counts the threads started, not the torrents loaded.
         Dim loaders As New List(Of Threading.Thread)
         For Each torr In FileIO.FileSystem.GetDirectoryInfo(myTemporaryTorrentFolder).GetFiles
-            Dim msTorr As Threading.Thread = New Threading.Thread(AddressOf LoadAddedTThread)
-            msTorr.Start(torr)
-            loaders.Add(msTorr)
+            Dim loader As Threading.Thread = New Threading.Thread(AddressOf LoadAddedTThread)
+            loader.Start(torr)
+            loaders.Add(loader)
             number_of_torrents_to_load += 1
         Next
         ' The saved torrents are registered before the watch folder and the command line add theirs.
-        loaders.ForEach(Sub(msTorr) msTorr.Join())
+        loaders.ForEach(Sub(loader) loader.Join())
     End Sub
 
     ''' <summary>
@@ -433,8 +433,8 @@ Partial Public Class Form1
     'Contextmenu trackers button
     Private Sub AddToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AddToolStripMenuItem.Click
         If TorrentListView.SelectedItems.Count > 0 Then
-            Dim tdlm As New Tracker_editor(GetTorrentObjectHandleByHash(TorrentListView.SelectedItems(0).Tag))
-            tdlm.ShowDialog()
+            Dim trackerEditor As New Tracker_editor(GetTorrentObjectHandleByHash(TorrentListView.SelectedItems(0).Tag))
+            trackerEditor.ShowDialog()
         End If
     End Sub
 

@@ -119,9 +119,9 @@ Partial Public Class Form1
                             ' For example, 300 MB uploaded on a 200 MB torrent shows 1.5.
                             H_LABEL_SHARE_RATION.Text = FormatNiceNumbers(GetTotalUploadedForATorrent(manager.InfoHash.ToString) / manager.Torrent.Size)
                             H_LABEL_THASH.Text = manager.Torrent.InfoHash.ToHex
-                            Dim gettorrented As Date = GetTorrentFirstAdded(manager.Torrent.InfoHash.ToString)
-                            H_LABEL_ADDEDON.Text = gettorrented.ToShortDateString & " " & gettorrented.ToShortTimeString
-                            gettorrented = Nothing
+                            Dim addedOn As Date = GetTorrentFirstAdded(manager.Torrent.InfoHash.ToString)
+                            H_LABEL_ADDEDON.Text = addedOn.ToShortDateString & " " & addedOn.ToShortTimeString
+                            addedOn = Nothing
 
 
                             ' Fix truncates, so 99.9 % shows as 99. The bar reads 100 only when
@@ -464,11 +464,11 @@ Partial Public Class Form1
 
     Sub NotifyTorrentFinished(ByVal t As TorrentManager)
 
-        Dim vlinK = New ValuesStore(MYDIR & "\tfan") ' tfan => notifier!
+        Dim notifiedStore = New ValuesStore(MYDIR & "\tfan") ' tfan => notifier!
 
         ' The tfan store is keyed by the hex info hash. Once a key is saved, later ticks return
         ' here without showing the balloon again.
-        If vlinK.KeyExist(t.Torrent.InfoHash.ToHex) Then Exit Sub
+        If notifiedStore.KeyExist(t.Torrent.InfoHash.ToHex) Then Exit Sub
 
 
         NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
@@ -477,8 +477,8 @@ Partial Public Class Form1
         NotifyIcon1.Tag = t.SavePath
         NotifyIcon1.ShowBalloonTip(10000)
 
-        vlinK.AddKey(t.Torrent.InfoHash.ToHex, "")
-        vlinK.Save()
+        notifiedStore.AddKey(t.Torrent.InfoHash.ToHex, "")
+        notifiedStore.Save()
 
     End Sub
 
@@ -501,17 +501,17 @@ Partial Public Class Form1
 
         Else
 
-            Dim p1c As New ListViewItem(p.Uri.ToString)
+            Dim peerItem As New ListViewItem(p.Uri.ToString)
 
-            p1c.Tag = (p.PeerID)
-            p1c.SubItems.Add(New ListViewItem.ListViewSubItem(p1c, p.ClientApp.ToString))
+            peerItem.Tag = (p.PeerID)
+            peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.ClientApp.ToString))
 
-            p1c.SubItems.Add(New ListViewItem.ListViewSubItem(p1c, p.PiecesSent))
-            p1c.SubItems.Add(New ListViewItem.ListViewSubItem(p1c, p.PiecesReceived))
-            p1c.SubItems.Add(New ListViewItem.ListViewSubItem(p1c, p.HashFails))
+            peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.PiecesSent))
+            peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.PiecesReceived))
+            peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.HashFails))
 
-            PeerListView.Items.Add(p1c)
-            p1c = Nothing
+            PeerListView.Items.Add(peerItem)
+            peerItem = Nothing
 
         End If
 
