@@ -38,7 +38,7 @@ Public Class FileMapper
         End Using
     End Sub
 
-    Private Sub UserControl1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub FileMapper_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         PaintMe(e.Graphics)
     End Sub
     Public Sub PaintMe(ByVal e As Graphics)
@@ -73,7 +73,7 @@ Public Class FileMapper
         Return (i / maxim) * Size.Width
     End Function
 
-    Private Sub PieceIndexView_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FileMapper_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Empty()
         Using g As Graphics = Me.CreateGraphics
             PaintMe(g)

@@ -217,7 +217,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Timer1_Tick runs this timer while a torrent is active.
+    ''' UI_Updater_Tick runs this timer while a torrent is active.
     ''' </summary>
     Private Sub DhtAnnoucer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DhtAnnoucer.Tick
         For Each t As TorrentManager In torrents

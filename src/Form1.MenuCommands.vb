@@ -238,7 +238,7 @@ Partial Public Class Form1
         NotifyIcon1.Tag = ""
     End Sub
 
-    Private Sub ForceStopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopToolStripMenuItem.Click
+    Private Sub StopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopToolStripMenuItem.Click
         If TorrentListView.SelectedItems.Count <> 0 Then
             For Each item As ListViewItem In TorrentListView.SelectedItems
                 GetTorrentObjectHandleByHash(item.Tag).ForceStop()

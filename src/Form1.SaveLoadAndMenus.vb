@@ -51,7 +51,7 @@ Partial Public Class Form1
                 t.Start()
         End Select
     End Sub
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PauseToolStripMenuItem.Click
+    Private Sub PauseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PauseToolStripMenuItem.Click
         If Me.TorrentListView.SelectedItems.Count = 0 Then
             Exit Sub
         End If

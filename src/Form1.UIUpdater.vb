@@ -13,7 +13,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UI_Updater.Tick
+    Private Sub UI_Updater_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UI_Updater.Tick
 
 
 

@@ -88,7 +88,7 @@ Public Class NewTorrent
         Return files.ToArray
     End Function
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.BackgroundWorker1.CancelAsync()
         ' A busy worker cannot be started again; RunWorkerCompleted gives Go back once it stops.
         Me.Button4.Enabled = Not Me.BackgroundWorker1.IsBusy
@@ -155,7 +155,7 @@ Public Class NewTorrent
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
         Me.Dispose()
     End Sub

@@ -83,7 +83,7 @@ Public Class PieceIndexView
             g.FillRectangle(Brushes.White, 0, 0, Width, Height)
         End Using
     End Sub
-    Private Sub UserControl1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub PieceIndexView_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         PaintMe(e.Graphics)
     End Sub
     Public Sub PaintMe(e As Graphics)
