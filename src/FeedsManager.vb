@@ -181,8 +181,7 @@ Public Class FeedsManager
                 ch.RssC = chh
             End If
         Next
-        Dim retin As Boolean = ListChanged(old, ch.RssC.Items)
-        Return retin
+        Return ListChanged(old, ch.RssC.Items)
     End Function
     Private Function ListChanged(ByVal old As RssItemCollection, ByVal newL As RssItemCollection) As Boolean
         ' OrElse stops at a count change, so index 0 is read only when both lists hold an item.

@@ -45,14 +45,14 @@ Public Class FloatingTS
     Private Sub EditSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSettingsToolStripMenuItem.Click
         Dim se As New TorrentSettingsEditor(t.Settings.UploadSlots, t.Settings.MaxUploadSpeed, t.Settings.MaxDownloadSpeed, t.Settings.MaxConnections, t.Settings.EnablePeerExchange, t.Settings.InitialSeedingEnabled, t.Settings.UseDht)
         If se.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            With (t.Settings)
+            With t.Settings
                 .UseDht = se.dht.Checked
                 .UploadSlots = CInt(se.maxUploadSlots.Text)
                 ' The dialog text is multiplied by 1024 before it is stored, so 50 becomes 51200.
                 ' Non-numeric text makes CInt throw here, after UseDht and UploadSlots have
                 ' already been changed.
-                .MaxUploadSpeed = CInt((se.MaxUP.Text)) * 1024
-                .MaxDownloadSpeed = CInt((se.MaxDL.Text)) * 1024
+                .MaxUploadSpeed = CInt(se.MaxUP.Text) * 1024
+                .MaxDownloadSpeed = CInt(se.MaxDL.Text) * 1024
                 .MaxConnections = CInt(se.MaximumConnections.Text)
                 .EnablePeerExchange = se.pex.Checked
                 .InitialSeedingEnabled = se.initseed.Checked

@@ -324,7 +324,6 @@ Public Class LabelsLogic
         Dim resultText As New Text.StringBuilder
 
         Try
-            Dim list As List(Of String) = GetLabelHandler(hash).Labels
             For Each xx As String In GetLabelHandler(hash).Labels
                 If xx = "" Then
 

@@ -531,7 +531,7 @@ Partial Public Class Form1
             ' A torrent whose fast resume data or Stop call throws is skipped, so the remaining
             ' torrents are still saved and stopped.
             Try
-                list.Add(CType(t.InfoHash.ToHex(), BEncodedString), CType(t.SaveFastResume().Encode(), BEncodedValue))
+                list.Add(t.InfoHash.ToHex(), t.SaveFastResume().Encode())
                 t.Stop()
             Catch ex As Exception
 

@@ -81,7 +81,7 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         Dim opens As New OpenFileDialog
         opens.Multiselect = True
-        opens.Filter = ("Fichero Torrent|*.torrent")
+        opens.Filter = "Fichero Torrent|*.torrent"
         If opens.ShowDialog = Windows.Forms.DialogResult.OK Then
             For Each filename As String In opens.FileNames
                 LoadTorrent(filename)

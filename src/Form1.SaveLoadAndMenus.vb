@@ -317,8 +317,7 @@ Partial Public Class Form1
         End SyncLock
         If vs.KeyExist(hash) Then
             Dim temp As String() = CStr(vs.GetKey(hash)).Split("|")
-            Dim dItem As New Date(CInt(temp.ElementAt(0)), CInt(temp.ElementAt(1)), CInt(temp.ElementAt(2)), CInt(temp.ElementAt(3)), CInt(temp.ElementAt(4)), CInt(temp.ElementAt(5)), CInt(temp.ElementAt(6)))
-            Return dItem
+            Return New Date(CInt(temp.ElementAt(0)), CInt(temp.ElementAt(1)), CInt(temp.ElementAt(2)), CInt(temp.ElementAt(3)), CInt(temp.ElementAt(4)), CInt(temp.ElementAt(5)), CInt(temp.ElementAt(6)))
         Else
             vs = Nothing
         End If

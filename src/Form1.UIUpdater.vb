@@ -53,7 +53,7 @@ Partial Public Class Form1
                     manager.ForceStop()
                 End If
 
-                UpdateTorrentItem((manager))
+                UpdateTorrentItem(manager)
 
 
                 ' With no selection or several selected rows, the detail panes are cleared on
@@ -99,7 +99,7 @@ Partial Public Class Form1
                             If manager.Progress = 100 Then
                                 H_LABEL_TCOMPLETEDON.Text = SetOrLoadCompletedTime(manager.Torrent.InfoHash.ToString)
                             Else
-                                H_LABEL_TCOMPLETEDON.Text = ("No completado")
+                                H_LABEL_TCOMPLETEDON.Text = "No completado"
                             End If
 
                             H_LABEL_COMMENT.Text = manager.Torrent.Comment
@@ -126,7 +126,7 @@ Partial Public Class Form1
 
                             ' Fix truncates, so 99.9 % shows as 99. The bar reads 100 only when
                             ' Progress is exactly 100.
-                            Dim progs As Integer = (Fix(manager.Progress))
+                            Dim progs As Integer = Fix(manager.Progress)
                             Npb1.Value = progs
                             H_PROGRESS_LABEL.Text = progs & " %"
                             progs = Nothing
@@ -362,41 +362,41 @@ Partial Public Class Form1
 
             ' The filter is picked by the prefix of the selected node's text, so the "(n)" count
             ' suffix does not matter. With no node selected, the exception is dropped and
-            ' selectedFilter keeps its previous value.
+            ' SelectedFilter keeps its previous value.
             If TreeView1.SelectedNode.Text.StartsWith("Descargando") Then
 
-                selectedFilter = "Descargando"
+                SelectedFilter = "Descargando"
 
             End If
 
             If TreeView1.SelectedNode.Text.StartsWith("Seeding") Then
 
-                selectedFilter = "Seeding"
+                SelectedFilter = "Seeding"
 
             End If
 
             If TreeView1.SelectedNode.Text.StartsWith("Activo") Then
 
-                selectedFilter = "Activo"
+                SelectedFilter = "Activo"
 
             End If
 
             If TreeView1.SelectedNode.Text.StartsWith("Inactivo") Then
 
-                selectedFilter = "Inactivo"
+                SelectedFilter = "Inactivo"
 
             End If
 
             If TreeView1.SelectedNode.Text.StartsWith("Completado") Then
 
-                selectedFilter = "Completado"
+                SelectedFilter = "Completado"
 
             End If
 
 
             If TreeView1.SelectedNode.Text.StartsWith("Torrents") Then
 
-                selectedFilter = "Torrents"
+                SelectedFilter = "Torrents"
 
             End If
 
@@ -415,7 +415,7 @@ Partial Public Class Form1
         End If
 
 
-        If tabcontrol1.selectedindex = 4 Then
+        If TabControl1.SelectedIndex = 4 Then
 
             RichTextBox1.Lines = logs.ToArray
         End If
@@ -503,7 +503,7 @@ Partial Public Class Form1
 
             Dim peerItem As New ListViewItem(p.Uri.ToString)
 
-            peerItem.Tag = (p.PeerID)
+            peerItem.Tag = p.PeerID
             peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.ClientApp.ToString))
 
             peerItem.SubItems.Add(New ListViewItem.ListViewSubItem(peerItem, p.PiecesSent))
@@ -639,8 +639,7 @@ Partial Public Class Form1
             If GetNodeLabel(i) = name Then
 
 
-                Dim p As Integer = LabelTree.Nodes(0).Nodes.IndexOf(i)
-                Return p
+                Return LabelTree.Nodes(0).Nodes.IndexOf(i)
 
 
             End If

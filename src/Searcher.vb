@@ -122,8 +122,7 @@ Public Class Searcher
         Catch ex As Exception
             Dim splitted As String()
             Dim rs As String
-            Dim s As String = p
-            splitted = s.Split("\")
+            splitted = p.Split("\")
 
             ' A trailing backslash leaves an empty last element, so the folder name before it is
             ' taken instead, e.g. "a\b\" splits to {"a","b",""} and gives "b".
