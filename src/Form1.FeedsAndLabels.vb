@@ -30,8 +30,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub feedo_ChannelsUpdated() Handles feedo.ChannelsUpdated
-        FeedsengineST.Text = "Motor de alimentadores FEED:Todos los feeds actualizados."
-        RebuildFeedCatalog()
+        Me.Invoke(Sub()
+                      FeedsengineST.Text = "Motor de alimentadores FEED:Todos los feeds actualizados."
+                      RebuildFeedCatalog()
+                  End Sub)
     End Sub
 
     Private Sub AddNewFeedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddNewFeedToolStripMenuItem.Click
@@ -99,7 +101,7 @@ Partial Public Class Form1
                 checkFeedItem.Tag = c.ID
                 ' Mono raises no DropDownItemClicked for an item that has its own submenu, so the
                 ' channel's Click starts the check too.
-                AddHandler checkFeedItem.Click, Sub(item, args) CheckFeedToolStripMenuItem_DropDownItemClicked(CheckFeedToolStripMenuItem, New ToolStripItemClickedEventArgs(item))
+                If checkFeedItem.HasDropDownItems Then AddHandler checkFeedItem.Click, Sub(item, args) CheckFeedToolStripMenuItem_DropDownItemClicked(CheckFeedToolStripMenuItem, New ToolStripItemClickedEventArgs(item))
 
 
                 RemoveFeedToolStripMenuItem.DropDownItems.Add(removeFeedItem)
@@ -130,14 +132,18 @@ Partial Public Class Form1
     End Sub
 
     Private Sub feedo_FeedAdded(ByVal feedURL As String) Handles feedo.FeedAdded
-        FeedsengineST.Text = "Motor de Feeds: Añadido el Feed '" & feedURL & "'"
-        RebuildFeedCatalog()
+        Me.Invoke(Sub()
+                      FeedsengineST.Text = "Motor de Feeds: Añadido el Feed '" & feedURL & "'"
+                      RebuildFeedCatalog()
+                  End Sub)
     End Sub
 
     Private Sub feedo_FeedUpdated(ByVal feedURL As String, ByVal id As String) Handles feedo.FeedUpdated
 
-        FeedsengineST.Text = "MotorFeed: Canal Actualizado '" & feedURL & "'"
-        RebuildFeedCatalog()
+        Me.Invoke(Sub()
+                      FeedsengineST.Text = "MotorFeed: Canal Actualizado '" & feedURL & "'"
+                      RebuildFeedCatalog()
+                  End Sub)
     End Sub
 
     Private Sub feedo_LoadCommenced() Handles feedo.LoadCommenced
@@ -169,8 +175,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub feedo_Loaded() Handles feedo.Loaded
-        FeedsengineST.Text = "Motor de Feeds: Cargado"
-        RebuildFeedCatalog()
+        Me.Invoke(Sub()
+                      FeedsengineST.Text = "Motor de Feeds: Cargado"
+                      RebuildFeedCatalog()
+                  End Sub)
     End Sub
 
     Private Sub ToolStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked

@@ -121,11 +121,20 @@ Public Class RulesTests
         Assert.IsFalse(CBool(changed.Invoke(fm, {c.RssC.Items, fm.GetChannelsFromURL(c.ParentURL)(0).Items})))
     End Sub
 
+    ' One click checks a channel once, an empty one too; the list changes on the UI thread only.
     <Test>
     Sub CheckingFeedsListsTheirNewItems()
-        Dim f = Main, title = TorrentKit.Unique("Check")
+        Dim f = Main, title = TorrentKit.Unique("Check"), empty = TorrentKit.Unique("Nada"), checks = 0, offThread = False
+        Dim feeds = CType(GetType(Form1).GetProperty("feedo", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), FeedsManager)
+        Dim counted As FeedsManager.FeedUpdatedEventHandler = Sub(url, id) Threading.Interlocked.Increment(checks)
+        Dim watched As EventHandler = Sub() offThread = offThread OrElse f.InvokeRequired
+        AddHandler feeds.FeedUpdated, counted
+        AddHandler f.FeedsengineST.TextChanged, watched
+        AddFeed(Feed(empty, 0), empty)
         AddFeed(Feed(title, 2), title)
         Expect(2, Function() FeedItems(title))
+        FeedPick(f.CheckFeedToolStripMenuItem, empty)
+        Until(Function() checks > 0)
         Feed(title, 3)
         FeedPick(f.CheckFeedToolStripMenuItem, title)
         Until(Function() FeedItems(title) = 3, 5)
@@ -135,7 +144,11 @@ Public Class RulesTests
         f.CheckAllFeedsToolStripMenuItem.PerformClick()
         Until(Function() f.FeedsengineST.Text.Contains("Todos los feeds actualizados"))
         Pump(500)
+        RemoveHandler feeds.FeedUpdated, counted
+        RemoveHandler f.FeedsengineST.TextChanged, watched
         Assert.AreEqual("3,4", one & "," & FeedItems(title), "listed after checking one, then all")
+        Assert.AreEqual(2, checks, "checks for two clicks")
+        Assert.IsFalse(offThread, "status set off the UI thread")
     End Sub
 
     Private Sub Scope(names As Boolean, files As Boolean)
